@@ -7,6 +7,373 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 #Region " Windows フォーム デザイナで生成されたコード "
 
+    'メモ : 以下のプロシージャは、Windows フォーム デザイナで必要です。
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+        Me.製品の選択 = New System.Windows.Forms.GroupBox
+        Me.Label1 = New System.Windows.Forms.Label
+        Me.ComboBox1 = New System.Windows.Forms.ComboBox
+        Me.Label2 = New System.Windows.Forms.Label
+        Me.ComboBox2 = New System.Windows.Forms.ComboBox
+        Me.GroupBox1 = New System.Windows.Forms.GroupBox
+        Me.Label3 = New System.Windows.Forms.Label
+        Me.TextBox1 = New System.Windows.Forms.TextBox
+        Me.Label4 = New System.Windows.Forms.Label
+        Me.TextBox2 = New System.Windows.Forms.TextBox
+        Me.Label5 = New System.Windows.Forms.Label
+        Me.TextBox3 = New System.Windows.Forms.TextBox
+        Me.GroupBox3 = New System.Windows.Forms.GroupBox
+        Me.Label15 = New System.Windows.Forms.Label
+        Me.TextBox11 = New System.Windows.Forms.TextBox
+        Me.Label16 = New System.Windows.Forms.Label
+        Me.TextBox12 = New System.Windows.Forms.TextBox
+        Me.Label7 = New System.Windows.Forms.Label
+        Me.Label6 = New System.Windows.Forms.Label
+        Me.TextBox4 = New System.Windows.Forms.TextBox
+        Me.Label8 = New System.Windows.Forms.Label
+        Me.ComboBox3 = New System.Windows.Forms.ComboBox
+        Me.GroupBox2 = New System.Windows.Forms.GroupBox
+        Me.Label9 = New System.Windows.Forms.Label
+        Me.TextBox5 = New System.Windows.Forms.TextBox
+        Me.Label10 = New System.Windows.Forms.Label
+        Me.TextBox6 = New System.Windows.Forms.TextBox
+        Me.Label11 = New System.Windows.Forms.Label
+        Me.TextBox7 = New System.Windows.Forms.TextBox
+        Me.Label12 = New System.Windows.Forms.Label
+        Me.TextBox8 = New System.Windows.Forms.TextBox
+        Me.Label13 = New System.Windows.Forms.Label
+        Me.TextBox9 = New System.Windows.Forms.TextBox
+        Me.Label14 = New System.Windows.Forms.Label
+        Me.TextBox10 = New System.Windows.Forms.TextBox
+        Me.Button1 = New System.Windows.Forms.Button
+        Me.Button2 = New System.Windows.Forms.Button
+        Me.製品の選択.SuspendLayout()
+        Me.GroupBox1.SuspendLayout()
+        Me.GroupBox2.SuspendLayout()
+        Me.GroupBox3.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        '製品の選択
+        '
+        Me.製品の選択.Controls.Add(Me.Label1)
+        Me.製品の選択.Controls.Add(Me.ComboBox1)
+        Me.製品の選択.Controls.Add(Me.Label2)
+        Me.製品の選択.Controls.Add(Me.ComboBox2)
+        Me.製品の選択.Location = New System.Drawing.Point(12, 12)
+        Me.製品の選択.Name = "製品の選択"
+        Me.製品の選択.Size = New System.Drawing.Size(560, 84)
+        Me.製品の選択.TabIndex = 0
+        Me.製品の選択.TabStop = False
+        Me.製品の選択.Text = "製品の選択"
+        '
+        'Label1
+        '
+        Me.Label1.Location = New System.Drawing.Point(12, 24)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(100, 20)
+        Me.Label1.Text = "製品の種類"
+        '
+        'ComboBox1
+        '
+        Me.ComboBox1.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.ComboBox1.Location = New System.Drawing.Point(120, 20)
+        Me.ComboBox1.Name = "ComboBox1"
+        Me.ComboBox1.Size = New System.Drawing.Size(150, 21)
+        Me.ComboBox1.TabIndex = 0
+        '
+        'Label2
+        '
+        Me.Label2.Location = New System.Drawing.Point(12, 52)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(100, 20)
+        Me.Label2.Text = "製品の寸法"
+        '
+        'ComboBox2
+        '
+        Me.ComboBox2.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.ComboBox2.Location = New System.Drawing.Point(120, 48)
+        Me.ComboBox2.Name = "ComboBox2"
+        Me.ComboBox2.Size = New System.Drawing.Size(250, 21)
+        Me.ComboBox2.TabIndex = 1
+        '
+        'GroupBox1
+        '
+        Me.GroupBox1.Controls.Add(Me.Label3)
+        Me.GroupBox1.Controls.Add(Me.TextBox1)
+        Me.GroupBox1.Controls.Add(Me.Label4)
+        Me.GroupBox1.Controls.Add(Me.TextBox2)
+        Me.GroupBox1.Controls.Add(Me.Label5)
+        Me.GroupBox1.Controls.Add(Me.TextBox3)
+        Me.GroupBox1.Location = New System.Drawing.Point(12, 104)
+        Me.GroupBox1.Name = "GroupBox1"
+        Me.GroupBox1.Size = New System.Drawing.Size(270, 112)
+        Me.GroupBox1.TabIndex = 1
+        Me.GroupBox1.TabStop = False
+        Me.GroupBox1.Text = "基礎"
+        '
+        'Label3
+        '
+        Me.Label3.Location = New System.Drawing.Point(12, 24)
+        Me.Label3.Name = "Label3"
+        Me.Label3.Size = New System.Drawing.Size(150, 20)
+        Me.Label3.Text = "基礎厚 (mm)"
+        '
+        'TextBox1
+        '
+        Me.TextBox1.Location = New System.Drawing.Point(170, 20)
+        Me.TextBox1.Name = "TextBox1"
+        Me.TextBox1.Size = New System.Drawing.Size(80, 20)
+        Me.TextBox1.TabIndex = 0
+        '
+        'Label4
+        '
+        Me.Label4.Location = New System.Drawing.Point(12, 52)
+        Me.Label4.Name = "Label4"
+        Me.Label4.Size = New System.Drawing.Size(150, 20)
+        Me.Label4.Text = "基礎幅 (mm)"
+        '
+        'TextBox2
+        '
+        Me.TextBox2.Location = New System.Drawing.Point(170, 48)
+        Me.TextBox2.Name = "TextBox2"
+        Me.TextBox2.Size = New System.Drawing.Size(80, 20)
+        Me.TextBox2.TabIndex = 1
+        '
+        'Label5
+        '
+        Me.Label5.Location = New System.Drawing.Point(12, 80)
+        Me.Label5.Name = "Label5"
+        Me.Label5.Size = New System.Drawing.Size(150, 20)
+        Me.Label5.Text = "モルタル厚 (mm)"
+        '
+        'TextBox3
+        '
+        Me.TextBox3.Location = New System.Drawing.Point(170, 76)
+        Me.TextBox3.Name = "TextBox3"
+        Me.TextBox3.Size = New System.Drawing.Size(80, 20)
+        Me.TextBox3.TabIndex = 2
+        '
+        'GroupBox3
+        '
+        Me.GroupBox3.Controls.Add(Me.Label15)
+        Me.GroupBox3.Controls.Add(Me.TextBox11)
+        Me.GroupBox3.Controls.Add(Me.Label16)
+        Me.GroupBox3.Controls.Add(Me.TextBox12)
+        Me.GroupBox3.Location = New System.Drawing.Point(302, 104)
+        Me.GroupBox3.Name = "GroupBox3"
+        Me.GroupBox3.Size = New System.Drawing.Size(270, 84)
+        Me.GroupBox3.TabIndex = 2
+        Me.GroupBox3.TabStop = False
+        Me.GroupBox3.Text = "基礎コンクリート"
+        '
+        'Label15
+        '
+        Me.Label15.Location = New System.Drawing.Point(12, 24)
+        Me.Label15.Name = "Label15"
+        Me.Label15.Size = New System.Drawing.Size(150, 20)
+        Me.Label15.Text = "幅 (mm)"
+        '
+        'TextBox11
+        '
+        Me.TextBox11.Location = New System.Drawing.Point(170, 20)
+        Me.TextBox11.Name = "TextBox11"
+        Me.TextBox11.Size = New System.Drawing.Size(80, 20)
+        Me.TextBox11.TabIndex = 0
+        '
+        'Label16
+        '
+        Me.Label16.Location = New System.Drawing.Point(12, 52)
+        Me.Label16.Name = "Label16"
+        Me.Label16.Size = New System.Drawing.Size(150, 20)
+        Me.Label16.Text = "厚さ (mm)"
+        '
+        'TextBox12
+        '
+        Me.TextBox12.Location = New System.Drawing.Point(170, 48)
+        Me.TextBox12.Name = "TextBox12"
+        Me.TextBox12.Size = New System.Drawing.Size(80, 20)
+        Me.TextBox12.TabIndex = 1
+        '
+        'Label7
+        '
+        Me.Label7.Location = New System.Drawing.Point(24, 232)
+        Me.Label7.Name = "Label7"
+        Me.Label7.Size = New System.Drawing.Size(50, 20)
+        Me.Label7.Text = "縮尺"
+        '
+        'Label6
+        '
+        Me.Label6.Location = New System.Drawing.Point(80, 232)
+        Me.Label6.Name = "Label6"
+        Me.Label6.Size = New System.Drawing.Size(30, 20)
+        Me.Label6.Text = "1 :"
+        '
+        'TextBox4
+        '
+        Me.TextBox4.Location = New System.Drawing.Point(112, 228)
+        Me.TextBox4.Name = "TextBox4"
+        Me.TextBox4.Size = New System.Drawing.Size(60, 20)
+        Me.TextBox4.TabIndex = 3
+        '
+        'Label8
+        '
+        Me.Label8.Location = New System.Drawing.Point(314, 232)
+        Me.Label8.Name = "Label8"
+        Me.Label8.Size = New System.Drawing.Size(100, 20)
+        Me.Label8.Text = "境界ブロック"
+        '
+        'ComboBox3
+        '
+        Me.ComboBox3.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.ComboBox3.Location = New System.Drawing.Point(420, 228)
+        Me.ComboBox3.Name = "ComboBox3"
+        Me.ComboBox3.Size = New System.Drawing.Size(150, 21)
+        Me.ComboBox3.TabIndex = 4
+        '
+        'GroupBox2
+        '
+        Me.GroupBox2.Controls.Add(Me.Label9)
+        Me.GroupBox2.Controls.Add(Me.TextBox5)
+        Me.GroupBox2.Controls.Add(Me.Label10)
+        Me.GroupBox2.Controls.Add(Me.TextBox6)
+        Me.GroupBox2.Controls.Add(Me.Label11)
+        Me.GroupBox2.Controls.Add(Me.TextBox7)
+        Me.GroupBox2.Controls.Add(Me.Label12)
+        Me.GroupBox2.Controls.Add(Me.TextBox8)
+        Me.GroupBox2.Controls.Add(Me.Label13)
+        Me.GroupBox2.Controls.Add(Me.TextBox9)
+        Me.GroupBox2.Controls.Add(Me.Label14)
+        Me.GroupBox2.Controls.Add(Me.TextBox10)
+        Me.GroupBox2.Location = New System.Drawing.Point(12, 264)
+        Me.GroupBox2.Name = "GroupBox2"
+        Me.GroupBox2.Size = New System.Drawing.Size(560, 112)
+        Me.GroupBox2.TabIndex = 5
+        Me.GroupBox2.TabStop = False
+        Me.GroupBox2.Text = "境界ブロック基礎"
+        '
+        'Label9
+        '
+        Me.Label9.Location = New System.Drawing.Point(12, 24)
+        Me.Label9.Name = "Label9"
+        Me.Label9.Size = New System.Drawing.Size(150, 20)
+        Me.Label9.Text = "モルタル幅 (mm)"
+        '
+        'TextBox5
+        '
+        Me.TextBox5.Location = New System.Drawing.Point(170, 20)
+        Me.TextBox5.Name = "TextBox5"
+        Me.TextBox5.Size = New System.Drawing.Size(80, 20)
+        Me.TextBox5.TabIndex = 0
+        '
+        'Label10
+        '
+        Me.Label10.Location = New System.Drawing.Point(290, 24)
+        Me.Label10.Name = "Label10"
+        Me.Label10.Size = New System.Drawing.Size(150, 20)
+        Me.Label10.Text = "モルタル厚 (mm)"
+        '
+        'TextBox6
+        '
+        Me.TextBox6.Location = New System.Drawing.Point(450, 20)
+        Me.TextBox6.Name = "TextBox6"
+        Me.TextBox6.Size = New System.Drawing.Size(80, 20)
+        Me.TextBox6.TabIndex = 1
+        '
+        'Label11
+        '
+        Me.Label11.Location = New System.Drawing.Point(12, 52)
+        Me.Label11.Name = "Label11"
+        Me.Label11.Size = New System.Drawing.Size(150, 20)
+        Me.Label11.Text = "基礎幅 (mm)"
+        '
+        'TextBox7
+        '
+        Me.TextBox7.Location = New System.Drawing.Point(170, 48)
+        Me.TextBox7.Name = "TextBox7"
+        Me.TextBox7.Size = New System.Drawing.Size(80, 20)
+        Me.TextBox7.TabIndex = 2
+        '
+        'Label12
+        '
+        Me.Label12.Location = New System.Drawing.Point(290, 52)
+        Me.Label12.Name = "Label12"
+        Me.Label12.Size = New System.Drawing.Size(150, 20)
+        Me.Label12.Text = "基礎厚 (mm)"
+        '
+        'TextBox8
+        '
+        Me.TextBox8.Location = New System.Drawing.Point(450, 48)
+        Me.TextBox8.Name = "TextBox8"
+        Me.TextBox8.Size = New System.Drawing.Size(80, 20)
+        Me.TextBox8.TabIndex = 3
+        '
+        'Label13
+        '
+        Me.Label13.Location = New System.Drawing.Point(12, 80)
+        Me.Label13.Name = "Label13"
+        Me.Label13.Size = New System.Drawing.Size(150, 20)
+        Me.Label13.Text = "砕石幅 (mm)"
+        '
+        'TextBox9
+        '
+        Me.TextBox9.Location = New System.Drawing.Point(170, 76)
+        Me.TextBox9.Name = "TextBox9"
+        Me.TextBox9.Size = New System.Drawing.Size(80, 20)
+        Me.TextBox9.TabIndex = 4
+        '
+        'Label14
+        '
+        Me.Label14.Location = New System.Drawing.Point(290, 80)
+        Me.Label14.Name = "Label14"
+        Me.Label14.Size = New System.Drawing.Size(150, 20)
+        Me.Label14.Text = "砕石厚 (mm)"
+        '
+        'TextBox10
+        '
+        Me.TextBox10.Location = New System.Drawing.Point(450, 76)
+        Me.TextBox10.Name = "TextBox10"
+        Me.TextBox10.Size = New System.Drawing.Size(80, 20)
+        Me.TextBox10.TabIndex = 5
+        '
+        'Button1
+        '
+        Me.Button1.Location = New System.Drawing.Point(380, 388)
+        Me.Button1.Name = "Button1"
+        Me.Button1.Size = New System.Drawing.Size(90, 30)
+        Me.Button1.TabIndex = 6
+        Me.Button1.Text = "作図"
+        '
+        'Button2
+        '
+        Me.Button2.Location = New System.Drawing.Point(482, 388)
+        Me.Button2.Name = "Button2"
+        Me.Button2.Size = New System.Drawing.Size(90, 30)
+        Me.Button2.TabIndex = 7
+        Me.Button2.Text = "終了"
+        '
+        'Form1
+        '
+        Me.ClientSize = New System.Drawing.Size(584, 430)
+        Me.Controls.Add(Me.製品の選択)
+        Me.Controls.Add(Me.GroupBox1)
+        Me.Controls.Add(Me.GroupBox3)
+        Me.Controls.Add(Me.Label7)
+        Me.Controls.Add(Me.Label6)
+        Me.Controls.Add(Me.TextBox4)
+        Me.Controls.Add(Me.Label8)
+        Me.Controls.Add(Me.ComboBox3)
+        Me.Controls.Add(Me.GroupBox2)
+        Me.Controls.Add(Me.Button1)
+        Me.Controls.Add(Me.Button2)
+        Me.Name = "Form1"
+        Me.Text = "単位数量"
+        Me.製品の選択.ResumeLayout(False)
+        Me.GroupBox1.ResumeLayout(False)
+        Me.GroupBox2.ResumeLayout(False)
+        Me.GroupBox3.ResumeLayout(False)
+        Me.ResumeLayout(False)
+
+    End Sub
+
 #End Region
 
     ''' <summary>

@@ -3,24 +3,7 @@ Option Explicit On
 Imports VB = Microsoft.VisualBasic
 Partial Public Class Form1
 	Inherits System.Windows.Forms.Form
-    Dim x1, y1, _
-        x2, y2, _
-        x3, y3, _
-        x4, y4, _
-        x5, y5, _
-        x6, y6, _
-        x7, y7, _
-        x8, y8, _
-        y13, y14, _
-        x15, y15, _
-        x16, y16, _
-        x17, y17, _
-        x19, y19, _
-        x20, y20, _
-        xx1, yy1, _
-        xx2, yy2, _
-        xx3, yy3, _
-        lft, rgt, up, down As Double
+    Dim x1 As Double
 
     Public Sub MaruMoji(ByVal x2 As Double, ByVal y2 As Double, ByVal r1 As Double, ByVal height As Integer, ByVal kaku As Double, ByVal Moji1 As String, ByVal Moji2 As String)
 
