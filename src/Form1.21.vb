@@ -40,7 +40,6 @@ Partial Public Class Form1
         PrintLine(fileno, 0)
         ' Group code 0 closes this entity; the next writer's entity name follows it.
         PrintLine(fileno, 0)
-        PrintLine(fileno, 0)
     End Sub
 
     ''' <summary>
@@ -285,7 +284,6 @@ Partial Public Class Form1
         PrintLine(fileno, 0)
 
         ' Group code 0 closes the entity.
-        PrintLine(fileno, 0)
         PrintLine(fileno, 0)
 
     End Sub
