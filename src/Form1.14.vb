@@ -895,9 +895,9 @@ Partial Public Class Form1
             imax = 9
         End If
 
-        ' The sizes of the type chosen before are removed first. When Syur matches no branch, for
-        ' example 0 when the selection is cleared, imax stays 0 and the list stays empty.
         ComboBox2.Items.Clear()
+        ' When Syur matches no branch, for example 0 when the selection is cleared, imax stays 0
+        ' and nothing is added.
         For k = 1 To imax
             ComboBox2.Items.Add(id(k))
         Next
