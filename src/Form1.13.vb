@@ -341,8 +341,8 @@ Partial Public Class Form1
         style = "KANJI"
         Titles2(x, y, x + 10, y, Heights, kaku, moji, style, OrgX, OrgY)
 
-        ' The thickness label here follows Morutaruatu instead of a fixed value.
-        moji = "t=" + Format(Morutaruatu, "0")
+        ' The thickness label follows the base thickness Kisoatu, as in Suryo2.
+        moji = "t=" + Format(Kisoatu, "0")
         y = 73
         x = 70 - mojisize * Len(moji) / 2
         kaku = 0
@@ -403,7 +403,7 @@ Partial Public Class Form1
         style = "KANJI"
         Titles2(x, y, x + 10, y, Heights, kaku, moji, style, OrgX, OrgY)
 
-        moji = Trim(Format(BL / 1000.0 * Morutaruatu / 1000.0 * 10.0 / 1000.0, "0.0"))
+        moji = Trim(Format(BL / 1000.0 * Morutaruatu / 1000.0 * 10.0, "0.0"))
         y = 65.5
         x = 182 - mojisize * Len(moji) / 2
         kaku = 0
@@ -440,7 +440,7 @@ Partial Public Class Form1
         style = "KANJI"
         Titles2(x, y, x + 10, y, Heights, kaku, moji, style, OrgX, OrgY)
 
-        moji = Trim(Format(BL / 1000.0 * Morutaruatu / 1000.0 * 10.0 / 1000.0, "0.0"))
+        moji = Trim(Format(BL / 1000.0 * Morutaruatu / 1000.0 * 10.0, "0.0"))
         y = 58.0
         x = 182 - mojisize * Len(moji) / 2
         kaku = 0

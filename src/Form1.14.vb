@@ -1060,7 +1060,7 @@ Partial Public Class Form1
         Fx(9) = Fx(8) - b4
         Fy(9) = Fy(8)
 
-        Fx(10) = b5 / 2 - (b - b5) / H / 2 * (rou)
+        Fx(10) = b5 / 2 + (b - b5) / H / 2 * (rou)
         Fy(10) = Fy(9) - H + (rou)
 
         rgt = Fx(6)

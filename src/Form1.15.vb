@@ -272,22 +272,22 @@ Partial Public Class Form1
         sa = Trim(Str(Math.Abs(y9 - y10) * Scal))
         mof = lft - 200 / Scal - (oft / Scal)
         moy = (y9 + y10) / 2 - mojisize * Len(sa) / 2
-        Call SnpoV(x10 - oft / Scal, y10, x9 - oft / Scal, y9, lft - 200 / Scal, y10, mof, moy, mojisize, sa, Gasou, "KANJI", Thickness, col, OrgX, OrgY)
+        Call SnpoV(x10 - oft / Scal, y10, x9 - oft / Scal, y9, lft - 200 / Scal, y10, mof, moy, mojisize, sa, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
 
         sa = Trim(Str(Math.Abs(y31 - y34) * Scal))
         mof = rgt + 200 / Scal - (oft / Scal)
         moy = (y31 + y34) / 2 - mojisize * Len(sa) / 2
-        Call SnpoV(x31 + oft / Scal, y31, x34 + oft / Scal, y34, rgt + 200 / Scal, y31, mof, moy, mojisize, sa, Gasou, "KANJI", Thickness, col, OrgX, OrgY)
+        Call SnpoV(x31 + oft / Scal, y31, x34 + oft / Scal, y34, rgt + 200 / Scal, y31, mof, moy, mojisize, sa, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
 
         sa = Trim(Str(Math.Abs(x16 - x15) * Scal))
         moy = down - 200 / Scal + (oft / Scal)
         mof = (x15 + x16) / 2 - mojisize * Len(sa) / 2
-        Call SnpoH(x15, y15 - oft / Scal, x16, y16 - oft / Scal, x15, down - 200 / Scal, mof, moy, mojisize, sa, Gasou, "KANJI", Thickness, col, OrgX, OrgY)
+        Call SnpoH(x15, y15 - oft / Scal, x16, y16 - oft / Scal, x15, down - 200 / Scal, mof, moy, mojisize, sa, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
 
         sa = Trim(Str(Math.Abs(x9 - x12) * Scal))
         moy = up + 200 / Scal + (oft / Scal)
         mof = (x9 + x12) / 2 - mojisize * Len(sa) / 2
-        Call SnpoH(x9, y9 + oft / Scal, x12, y12 + oft / Scal, x9, up + 200 / Scal, mof, moy, mojisize, sa, Gasou, "KANJI", Thickness, col, OrgX, OrgY)
+        Call SnpoH(x9, y9 + oft / Scal, x12, y12 + oft / Scal, x9, up + 200 / Scal, mof, moy, mojisize, sa, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
 
         ''文字
         Call layer0("D-STR-HTXT")

@@ -205,7 +205,7 @@ Partial Public Class Form1
         kas4(9) = kas4(8)
         x9 = Kyori(9)
         y9 = kas4(9)
-        Kyori(10) = b5 / 2 - (b - b5) / H / 2 * hd
+        Kyori(10) = b5 / 2 + (b - b5) / H / 2 * hd
         kas4(10) = kas4(9) - H + hd
         x22 = Kyori(10)
         y22 = kas4(10)
@@ -291,27 +291,26 @@ Partial Public Class Form1
         org(105, 150)
         '------掘削マーク
 
+        ' Bedding mortar under the channel, b7 wide and Hmort deep. Its corners are kept for the
+        ' dimensions below; the outline is drawn only when Hmort is not zero.
+        Kyori(1) = -b7 / 2
+        kas4(1) = 0
+        Kyori(2) = Kyori(1) + b7
+
+        kas4(2) = kas4(1)
+        y31 = kas4(2)
+        Kyori(3) = Kyori(2)
+        kas4(3) = kas4(2) - Hmort
+        x16 = Kyori(3)
+        y16 = kas4(3)
+        Kyori(4) = Kyori(3) - b7
+        kas4(4) = kas4(3)
+        x15 = Kyori(4)
+        y15 = kas4(4)
+        Kyori(5) = Kyori(4)
+        kas4(5) = kas4(4) + Hmort
+
         If Hmort <> 0 Then
-
-            ' Bedding mortar under the channel, b7 wide and Hmort deep. It is drawn only when
-            ' Hmort is not zero.
-            Kyori(1) = -b7 / 2
-            kas4(1) = 0
-            Kyori(2) = Kyori(1) + b7
-
-            kas4(2) = kas4(1)
-            y31 = kas4(2)
-            Kyori(3) = Kyori(2)
-            kas4(3) = kas4(2) - Hmort
-            x16 = Kyori(3)
-            y16 = kas4(3)
-            Kyori(4) = Kyori(3) - b7
-            kas4(4) = kas4(3)
-            x15 = Kyori(4)
-            y15 = kas4(4)
-            Kyori(5) = Kyori(4)
-            kas4(5) = kas4(4) + Hmort
-
             kakou11(Kyori, kas4, 5, Gasou, Thickness, col, OrgX, OrgY)
         End If
         org(105, 150)  'ｸﾘｱ画面再描画
@@ -484,19 +483,22 @@ Partial Public Class Form1
         '寸法記入
         layer0("D-STR-HTXT")
 
-        xx1 = x16 * 3 / 4
-        yy1 = (y30 + y16) / 2
-        xx2 = xx1 + 20
-        yy2 = yy1 - 7
-        xx3 = xx2 + 20
-        yy3 = yy2
-        ' The last leg is kept horizontal (yy3 = yy2) so the label written along it at angle 0
-        ' sits on the shoulder.
-        Dlead1(xx1, yy1, xx2, yy2, xx3, yy3, Gasou, Thickness, col, OrgX, OrgY)
-        Heights = 50 / Scal
-        kaku = 0
-        txt = "敷モルタル"
-        Titles2(xx2, (yy2 + yy3) / 2, xx3, (yy2 + yy3) / 2, Heights, kaku, txt, "KANJI", OrgX, OrgY)
+        ' Like the mortar outline, its leader and label are drawn only when Hmort is not zero.
+        If Hmort <> 0 Then
+            xx1 = x16 * 3 / 4
+            yy1 = (y31 + y16) / 2
+            xx2 = xx1 + 20
+            yy2 = yy1 - 7
+            xx3 = xx2 + 20
+            yy3 = yy2
+            ' The last leg is kept horizontal (yy3 = yy2) so the label written along it at angle 0
+            ' sits on the shoulder.
+            Dlead1(xx1, yy1, xx2, yy2, xx3, yy3, Gasou, Thickness, col, OrgX, OrgY)
+            Heights = 50 / Scal
+            kaku = 0
+            txt = "敷モルタル"
+            Titles2(xx2, (yy2 + yy3) / 2, xx3, (yy2 + yy3) / 2, Heights, kaku, txt, "KANJI", OrgX, OrgY)
+        End If
 
         xx1 = x18 * 3 / 4
         yy1 = (y18 + y19) / 2

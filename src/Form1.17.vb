@@ -321,7 +321,7 @@ Partial Public Class Form1
         layer0("D-STR-HTXT")
         ' The leader starts three quarters of the way out to the mortar's right edge.
         xx1 = 3 * x16 / 4
-        yy1 = (y30 + y16) / 2
+        yy1 = (y31 + y16) / 2
         xx2 = xx1 + 20
         yy2 = yy1 - 7
         xx3 = xx2 + 20

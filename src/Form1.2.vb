@@ -1112,7 +1112,7 @@ Partial Public Class Form1
                 Call CBX.setCBX("2200×1800", 2200, 2560, 1800, 2200, 1500, 200, 200, 180, 200)
             End If
             If Syur2 = 26 Then
-                Call CBX.setCBX("2200×2200", 2200, 2560, 2000, 2600, 1500, 200, 200, 180, 200)
+                Call CBX.setCBX("2200×2200", 2200, 2560, 2200, 2600, 1500, 200, 200, 180, 200)
             End If
             If Syur2 = 27 Then
                 Call CBX.setCBX("2300×1500", 2300, 2660, 1500, 1900, 1500, 200, 200, 180, 200)
@@ -1121,16 +1121,16 @@ Partial Public Class Form1
                 Call CBX.setCBX("2300×1800", 2300, 2660, 1800, 2200, 1500, 200, 200, 180, 200)
             End If
             If Syur2 = 29 Then
-                Call CBX.setCBX("2300×2000", 2300, 2600, 2000, 2400, 1500, 200, 200, 180, 200)
+                Call CBX.setCBX("2300×2000", 2300, 2660, 2000, 2400, 1500, 200, 200, 180, 200)
             End If
             If Syur2 = 30 Then
-                Call CBX.setCBX("2300×2300", 2300, 2600, 2300, 2700, 1500, 200, 200, 180, 200)
+                Call CBX.setCBX("2300×2300", 2300, 2660, 2300, 2700, 1500, 200, 200, 180, 200)
             End If
             If Syur2 = 31 Then
                 Call CBX.setCBX("2400×2000", 2400, 2780, 2000, 2420, 1500, 210, 210, 190, 200)
             End If
             If Syur2 = 32 Then
-                Call CBX.setCBX("2400×2400", 2400, 2780, 2400, 2620, 1500, 210, 210, 190, 200)
+                Call CBX.setCBX("2400×2400", 2400, 2780, 2400, 2820, 1500, 210, 210, 190, 200)
             End If
             If Syur2 = 33 Then
                 Call CBX.setCBX("2500×1500", 2500, 2900, 1500, 1940, 1500, 220, 220, 200, 200)
@@ -1186,11 +1186,12 @@ Partial Public Class Form1
             CMD = CBX.Name & "が選択されました。"
 
             Call Suryo6()
-            ' Bc is taken from KisoConB the same way Bg is taken from Kisohaba: half the width
-            ' left on each side of b7, in drawing units.
-            Bc = (KisoConB / Scal - b7) / 2
+            ' Bc and Bg are the half widths of the base concrete and the crushed stone, in drawing
+            ' units: BOX1 draws them from -Bc to Bc and from -Bg to Bg. The box sets no base width
+            ' b7 of its own, so the one left by another type must not narrow them.
+            Bc = KisoConB / Scal / 2
             Hc = KisoConH / Scal
-            Bg = (Kisohaba / Scal - b7) / 2
+            Bg = Kisohaba / Scal / 2
             Hg = Kisoatu / Scal
             Hmort = Morutaruatu / Scal
             Call BOX1()

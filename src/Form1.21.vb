@@ -138,7 +138,7 @@ Partial Public Class Form1
         '20090601
         '2009/05/28
         '2009/05/29
-        ARCDXF(x1, y1, r1, Bang, Eang, Gasou, Thickness, col)
+        ARCDXF(x1, y1, r1, Bang, Eang, Gasou, Thickness, Color)
 
     End Sub
     Public Sub arc2(ByVal x1 As Double, ByVal y1 As Double, ByVal r1 As Double, ByVal Bang As Double, ByVal Eang As Double, ByVal Gasou As String, ByVal Thickness As Double, ByVal Color As Integer, ByVal OrgX As Double, ByVal OrgY As Double)
@@ -432,10 +432,10 @@ Partial Public Class Form1
                 kaku = 180
             End If
         Else
-            ' Adding 180 only to negative results keeps sloped directions in 0 to 180, e.g.
-            ' p1(0,0), p2(1,-1) gives -45 + 180 = 135.
+            ' Adding 180 when p2 lies left of p1 turns the arctangent into the direction from p1 to
+            ' p2, e.g. p1(0,0), p2(-1,-1) gives 45 + 180 = 225 and p2(1,-1) stays at -45.
             kaku = Atan((y1 - y2) / (x1 - x2)) * 180 / Pi
-            If kaku < 0 Then
+            If x1 > x2 Then
                 kaku = 180 + kaku
             End If
         End If

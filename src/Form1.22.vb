@@ -161,7 +161,7 @@ Partial Public Class Form1
         LYR(3) = yk4
         CODE2(4) = xk2
         LYR(4) = yk2
-        kakou11(CODE2, LYR, 4, Gasou, thick, col, Orgx, Orgy)
+        kakou11(CODE2, LYR, 4, gaso, thick, col, Orgx, Orgy)
 
         dsp = Yasen
         ' Yasen and Pi are fields and must be set before this call, since dst = dsp*tan(15
@@ -199,7 +199,7 @@ Partial Public Class Form1
         hcoll = 1.0#
         ' Int floors the size, so 3.7 gives 3 and -2.5 gives -3.
         Heights = Int(mojisize)
-        RIGHTTEXTDXF(Gasou, thick, Heights, moji, hcoll, rkaku, style, mxt + Orgx, myt + Orgy, mx5 + Orgx, my5 + Orgy)
+        RIGHTTEXTDXF(gaso, thick, Heights, moji, hcoll, rkaku, style, mxt + Orgx, myt + Orgy, mx5 + Orgx, my5 + Orgy)
 
     End Sub
     ''' <summary>
@@ -227,7 +227,7 @@ Partial Public Class Form1
         LYR(3) = yk4
         CODE2(4) = xk2
         LYR(4) = yk2
-        kakou11(CODE2, LYR, 4, Gasou, thick, col, Orgx, Orgy)
+        kakou11(CODE2, LYR, 4, gaso, thick, col, Orgx, Orgy)
 
         dsp = Yasen
         dst = dsp * Math.Tan(15 * Pi / 180)
@@ -259,7 +259,7 @@ Partial Public Class Form1
 
         hcoll = 1.0#
         Heights = Int(mojisize)
-        RIGHTTEXTDXF(Gasou, thick, Heights, moji, hcoll, rkaku, style, mxt + Orgx, myt + Orgy, mx5 + Orgx, my5 + Orgy)
+        RIGHTTEXTDXF(gaso, thick, Heights, moji, hcoll, rkaku, style, mxt + Orgx, myt + Orgy, mx5 + Orgx, my5 + Orgy)
 
     End Sub
     ''' <summary>

@@ -219,7 +219,7 @@ Partial Public Class Form1
         SnpoV(lft - oft / Scal, y7, lft - oft / Scal, y2, lft - 100 / Scal, y7,
             Chx, Chy, mojisize, Sn1, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
 
-        Sn1 = Trim(Str(Math.Abs(y11 - y2) * Scal))
+        Sn1 = Trim(Str(Math.Abs(y1 - y2) * Scal))
         ' Overall dimensions go on a second tier 200 mm out, so they clear the part dimensions at
         ' 100 mm.
         Chx = lft - 200 / Scal - oft / Scal

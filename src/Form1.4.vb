@@ -368,6 +368,8 @@ Partial Public Class Form1
         x20 = -(b11 / 2) + 70 / Scal
         x10 = x20
         y10 = y20
+        ' With jj = 0 the next bar is this one; the jj block below moves x11 on by jj.
+        x11 = x20
         Call dots(x20, y20, 13 / Scal, OrgX, OrgY)
 
         If jj <> 0 Then
@@ -392,6 +394,8 @@ Partial Public Class Form1
             x20 = -(b11 / 2) + 70 / Scal + jj + f * i
             Call dots(x20, y20, 13 / Scal, OrgX, OrgY)
         Next
+        ' With jj = 0 the last pitch bar is the last bar; the jj block below moves x12 on by jj.
+        x12 = x20
 
         If jj <> 0 Then
 

@@ -279,6 +279,8 @@ Partial Public Class Form1
         x20 = -b11 / 2 + 70 / Scal
         x10 = x20
         y10 = y20
+        ' With jj = 0 the next bar is this one; the jj block below moves x11 on by jj.
+        x11 = x20
         Call dots(x20, y20, CInt(13 / Scal), OrgX, OrgY)
         If jj <> 0 Then
             y20 = 63.5 / Scal
@@ -498,7 +500,7 @@ Partial Public Class Form1
             Call heikosunp2(x10, (y26 + y27) / 2, 0 / Scal, 0 / Scal, jj, 1, 1, OrgX, OrgY)
         End If
         For i = 1 To nPit
-            Call heikosunp2(x10 + jj, (y26 + y27) / 2, 0 / Scal, 0 / Scal, Pit, 3, 1, OrgX, OrgY)
+            Call heikosunp2(x10 + jj + Pit * (i - 1), (y26 + y27) / 2, 0 / Scal, 0 / Scal, Pit, 1, 1, OrgX, OrgY)
         Next
         If jj <> 0 Then
             Call heikosunp2(x10 + jj + Pit * nPit, (y26 + y27) / 2, 200 / Scal, 0 / Scal, jj, 2, 1, OrgX, OrgY)

@@ -215,20 +215,19 @@ Partial Public Class Form1
 		'管芯寸法線
 		Dim px, py, rx, ry, rx2, ry2, rx3, ry3 As Double
 		
-		' These are points at 30° and 210° on the outer and inner radii, about the midpoint of the
-		' bed-top chord (x7 = -x6, y6 = y7). Together they form one diagonal across both walls and
-		' the bore.
-		px = (d1 / 2 + t1) * Math.Cos(3.141562 * 30 / 180) + (x6 + x7) / 2 '座標　1
-		py = (d1 / 2 + t1) * Math.Sin(3.141562 * 30 / 180) + (y6 + y7) / 2
+		' These are points at 30° and 210° on the outer and inner radii, about the pipe centre
+		' (x1, y1). Together they form one diagonal across both walls and the bore.
+		px = (d1 / 2 + t1) * Math.Cos(3.141562 * 30 / 180) + x1 '座標　1
+		py = (d1 / 2 + t1) * Math.Sin(3.141562 * 30 / 180) + y1
 		
-		rx = d1 / 2 * Math.Cos(3.141562 * 30 / 180) + (x6 + x7) / 2 '座標　2
-		ry = d1 / 2 * Math.Sin(3.141562 * 30 / 180) + (y6 + y7) / 2
+		rx = d1 / 2 * Math.Cos(3.141562 * 30 / 180) + x1 '座標　2
+		ry = d1 / 2 * Math.Sin(3.141562 * 30 / 180) + y1
 		
-		rx2 = (d1 / 2 + t1) * Math.Cos(3.141562 * 210 / 180) + (x6 + x7) / 2 '座標　3
-		ry2 = (d1 / 2 + t1) * Math.Sin(3.141562 * 210 / 180) + (y6 + y7) / 2
+		rx2 = (d1 / 2 + t1) * Math.Cos(3.141562 * 210 / 180) + x1 '座標　3
+		ry2 = (d1 / 2 + t1) * Math.Sin(3.141562 * 210 / 180) + y1
 		
-		rx3 = d1 / 2 * Math.Cos(3.141562 * 210 / 180) + (x6 + x7) / 2 '座標　4
-		ry3 = d1 / 2 * Math.Sin(3.141562 * 210 / 180) + (y6 + y7) / 2
+		rx3 = d1 / 2 * Math.Cos(3.141562 * 210 / 180) + x1 '座標　4
+		ry3 = d1 / 2 * Math.Sin(3.141562 * 210 / 180) + y1
 		
 		Call arrow(px, py, rx, ry, -40 * Math.Cos(3.141562 * 15 / 180) / Scal, 40 * Math.Sin(3.141562 * 15 / 180) / Scal, OrgX, OrgY)
 		Call arrow(rx, ry, rx3, ry3, 40 * Math.Cos(3.141562 * 15 / 180) / Scal, 40 * Math.Sin(3.141562 * 15 / 180) / Scal, OrgX, OrgY)

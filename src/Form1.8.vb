@@ -156,19 +156,19 @@ Partial Public Class Form1
         '-----------H-TXTの作成--------------------------
         layer0("D-STR-HTXT")
         ' This angle is about 30°, and the one at 207 points the opposite way (about 210°). So the
-        ' A and B points lie on one diameter through the midpoint of the cradle chord, (0, h22).
-        mojiA = (d1 / 2 + t1) * Cos(0.5235936666666666) + (x6 + x7) / 2
+        ' A and B points lie on one diameter through the pipe centre (x1, y1).
+        mojiA = (d1 / 2 + t1) * Cos(0.5235936666666666) + x1
         Dim mojiA2, mojiA3 As Double
-        moji6 = (d1 / 2 + t1) * Sin(0.5235936666666666) + (y6 + y7) / 2
-        mojiA2 = d1 / 2 * Cos(0.5235936666666666) + (x6 + x7) / 2
-        mojiA3 = d1 / 2 * Sin(0.5235936666666666) + (y6 + y7) / 2
+        moji6 = (d1 / 2 + t1) * Sin(0.5235936666666666) + y1
+        mojiA2 = d1 / 2 * Cos(0.5235936666666666) + x1
+        mojiA3 = d1 / 2 * Sin(0.5235936666666666) + y1
 
         Dim mojiB, moji7 As Double
-        mojiB = (d1 / 2 + t1) * Cos(3.6651556666666667) + (x6 + x7) / 2
-        moji7 = (d1 / 2 + t1) * Sin(3.6651556666666667) + (y6 + y7) / 2
+        mojiB = (d1 / 2 + t1) * Cos(3.6651556666666667) + x1
+        moji7 = (d1 / 2 + t1) * Sin(3.6651556666666667) + y1
         Dim mojiB2, mojiB3 As Double
-        mojiB2 = d1 / 2 * Cos(3.6651556666666667) + (x6 + x7) / 2
-        mojiB3 = d1 / 2 * Sin(3.6651556666666667) + (y6 + y7) / 2
+        mojiB2 = d1 / 2 * Cos(3.6651556666666667) + x1
+        mojiB3 = d1 / 2 * Sin(3.6651556666666667) + y1
 
         ' The last two arguments are a 40-unit offset at about 15°, divided by Scal like every
         ' other drawn size.
