@@ -79,7 +79,7 @@ Partial Public Class Form1
 
         ' The width is converted from mm to m and rounded to one decimal while the quantity keeps
         ' three, so 1234 mm shows "1.2×10.0" beside 12.340.
-        ClipString = Trim$(Format(Kisohaba / 1000, "0.0") + "×" + Format(10, "0.0"))
+        ClipString = Trim$(Format(Kisohaba / 1000, "0.000") + "×" + Format(10, "0.0"))
         Ys = 95.5
         Xs = 125 - mojisize * Len(ClipString) / 2
         kaku = 0
@@ -140,7 +140,7 @@ Partial Public Class Form1
         ' Restores the 2.5 size. Every later cell in this table is drawn and centred with it.
         mojisize = 2.5
         Heights = mojisize
-        ClipString = Trim$(Format(Kisohaba / 1000, "0.0") + "×" + Format(10, "0.0"))
+        ClipString = Trim$(Format(Kisohaba / 1000, "0.000") + "×" + Format(10, "0.0"))
         Ys = 88
         Xs = 125 - mojisize * Len(ClipString) / 2
         kaku = 0
@@ -528,7 +528,7 @@ Partial Public Class Form1
         style = "KANJI"
         Titles2(Xs, Ys, Xs + 10, Ys, Heights, kaku, ClipString, style, OrgX, OrgY)
 
-        ClipString = Trim$(Format(Kisohaba / 1000, "0.0") + "×" + Format(10, "0.0"))
+        ClipString = Trim$(Format(Kisohaba / 1000, "0.000") + "×" + Format(10, "0.0"))
         Ys = 80.5
         Xs = 125 - mojisize * Len(ClipString) / 2
         kaku = 0
@@ -578,7 +578,7 @@ Partial Public Class Form1
         mojisize = 2.5
         Heights = mojisize
 
-        ClipString = Trim(Format(Kisohaba / 1000, "0.0") + "×" + Format(10, "0.0"))
+        ClipString = Trim(Format(Kisohaba / 1000, "0.000") + "×" + Format(10, "0.0"))
         Ys = 73
         Xs = 125 - mojisize * Len(ClipString) / 2
         kaku = 0

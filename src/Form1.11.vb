@@ -51,7 +51,7 @@ Partial Public Class Form1
 
         ' The working shows widths to one decimal while the quantity uses three, so the two can
         ' differ in the last shown digit.
-        tt = Trim(Format(Kisohaba / 1000, "0.0") & "×" & Format(10, "0.0"))
+        tt = Trim(Format(Kisohaba / 1000, "0.000") & "×" & Format(10, "0.0"))
         y = 80.5
         x = 125 - (mojisize * Len(tt)) / 2
         kaku = 0
@@ -102,7 +102,7 @@ Partial Public Class Form1
         Titles2(x, y, x + 10, y, Heights, kaku, tt, style, OrgX, OrgY)
         mojisize = 2.5
         Heights = mojisize
-        tt = Trim(Format(Kisohaba / 1000, "0.0") & "×" & Format(10, "0.0"))
+        tt = Trim(Format(Kisohaba / 1000, "0.000") & "×" & Format(10, "0.0"))
         y = 73
         x = 125 - (mojisize * Len(tt)) / 2
         kaku = 0
@@ -294,7 +294,7 @@ Partial Public Class Form1
 
         mojisize = 2.5
         Heights = mojisize
-        tt = Trim(Format(Kisohaba / 1000, "0.0") & "×" & Format(10, "0.0"))
+        tt = Trim(Format(Kisohaba / 1000, "0.000") & "×" & Format(10, "0.0"))
         y = 73
         x = 125 - (mojisize * Len(tt)) / 2
         kaku = 0
@@ -411,7 +411,7 @@ Partial Public Class Form1
 
         mojisize = 2.5
         Heights = mojisize
-        tt = Trim(Format(FkisoB / 1000, "0.0") & "×" & Format(10, "0.0"))
+        tt = Trim(Format(FkisoB / 1000, "0.000") & "×" & Format(10, "0.0"))
         y = 50.5
         x = 125 - (mojisize * Len(tt)) / 2
         kaku = 0

@@ -53,9 +53,9 @@ Partial Public Class Form1
         style = "KANJI"
         Titles2(px, py, px + 10, py, Heights, kaku, t, style, OrgX, OrgY)
 
-        ' The formula shows the width to one decimal only, while the quantity uses three. A 650 mm
-        ' width therefore cannot show as 0.65 in the formula, though the quantity reads 6.500.
-        t = Trim(Format(Kisohaba / 1000, "0.0") & "×" & Format(10.0#, "0.0"))
+        ' The formula shows the width to three decimals, like the quantity: a 650 mm width shows
+        ' 0.650 and the quantity reads 6.500.
+        t = Trim(Format(Kisohaba / 1000, "0.000") & "×" & Format(10.0#, "0.0"))
         py = 80.5
         px = 125 - mojisize * Len(t) / 2
         kaku = 0.0#
@@ -105,7 +105,7 @@ Partial Public Class Form1
 
         mojisize = 2.5
         Heights = mojisize
-        t = Trim(Format(Kisohaba / 1000, "0.0") & "×" & Format(10.0#, "0.0"))
+        t = Trim(Format(Kisohaba / 1000, "0.000") & "×" & Format(10.0#, "0.0"))
         py = 73.0#
         px = 125 - mojisize * Len(t) / 2
         kaku = 0.0#
@@ -245,7 +245,7 @@ Partial Public Class Form1
         style = "KANJI"
         Titles2(px, py, px + 10, py, Heights, kaku, t, style, OrgX, OrgY)
 
-        t = Trim(Format(Kisohaba / 1000, "0.0") & "×" & Format(10.0#, "0.0"))
+        t = Trim(Format(Kisohaba / 1000, "0.000") & "×" & Format(10.0#, "0.0"))
         py = 80.5
         px = 125 - mojisize * Len(t) / 2
         kaku = 0.0#
@@ -291,7 +291,7 @@ Partial Public Class Form1
 
         mojisize = 2.5
         Heights = mojisize
-        t = Trim(Format(Kisohaba / 1000, "0.0") & "×" & Format(10.0#, "0.0"))
+        t = Trim(Format(Kisohaba / 1000, "0.000") & "×" & Format(10.0#, "0.0"))
         py = 73.0#
         px = 125 - mojisize * Len(t) / 2
         kaku = 0.0#

@@ -873,6 +873,7 @@ Partial Public Class Form1
             ir(6) = "片面R　B種"
             ir(7) = "片面R　C種"
             jmax = 7
+            ComboBox3.Items.Clear()
             For k = 1 To jmax
                 ComboBox3.Items.Add(ir(k))
             Next
@@ -1268,20 +1269,20 @@ Partial Public Class Form1
 
         jiyou = VB.Trim(Str(Math.Abs(x10 - x11) * Scal))
         hy = (down) - 100 / Scal + oft / Scal
-        hx = (x10 + x11) / 2 - mojisize * Len(jiyou) / 2 / Scal
+        hx = (x10 + x11) / 2 - mojisize * Len(jiyou) / 2
 
         Call SnpoH(x10, (down) - oft / Scal, x11, (down) - oft / Scal, x10, (down) - 100 / Scal, hx, hy, mojisize, jiyou, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
 
         jiyou = VB.Trim(Str(Math.Abs(x11 - x13) * Scal))
         hy = (down) - 100 / Scal + oft / Scal
-        hx = (x11 + x13) / 2 - mojisize * Len(jiyou) / 2 / Scal
+        hx = (x11 + x13) / 2 - mojisize * Len(jiyou) / 2
 
         Call SnpoH(x11, (down) - oft / Scal, x13, (down) - oft / Scal, x11, (down) - 100 / Scal, hx, hy, mojisize, jiyou, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
 
 
         jiyou = VB.Trim(Str(Math.Abs(x14 - x13) * Scal))
         hy = (down) - 200 / Scal + oft / Scal
-        hx = (x14 + x13) / 2 - mojisize * Len(jiyou) / 2 / Scal
+        hx = (x14 + x13) / 2 - mojisize * Len(jiyou) / 2
 
         Call SnpoH(x14, (down) - oft / Scal, x13, (down) - oft / Scal, x14, (down) - 200 / Scal, hx, hy, mojisize, jiyou, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
 

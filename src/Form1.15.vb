@@ -260,12 +260,12 @@ Partial Public Class Form1
 
         sa = Trim(Str(Math.Abs(x1 - x2) * Scal))
         moy = down - 100 / Scal + (oft / Scal)
-        mof = (x2 + x1) / 2 - mojisize * Len(sa) / 2 / Scal
+        mof = (x2 + x1) / 2 - mojisize * Len(sa) / 2
         Call SnpoH(x1, y(4) - oft / Scal, x2, y(4) - oft / Scal, x1, down - 100 / Scal, mof, moy, mojisize, sa, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
 
         sa = Trim(Str(Math.Abs(x2 - x(3)) * Scal))
         moy = down - 100 / Scal + (oft / Scal)
-        mof = (x2 + x(3)) / 2 - mojisize * Len(sa) / 2 / Scal
+        mof = (x2 + x(3)) / 2 - mojisize * Len(sa) / 2
         Call SnpoH(x2, y(4) - oft / Scal, x(3), y(4) - oft / Scal, x2, down - 100 / Scal, mof, moy, mojisize, sa, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
 
         '掲載の下に寸法標記

@@ -251,11 +251,11 @@ Partial Public Class Form1
         SnpoH(x20, down - oft / Scal, x17, down - oft / Scal, x20, down - 100 / Scal, mojiX, mojiY, mojisize, moji, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
         moji = Trim(Str(Abs(x17 - x16) * Scal))
         mojiY = down - 100 / Scal + oft / Scal
-        mojiX = (x17 + x16) / 2 - mojisize * Len(moji) / 2 / Scal
+        mojiX = (x17 + x16) / 2 - mojisize * Len(moji) / 2
         SnpoH(x17, down - oft / Scal, x16, down - oft / Scal, x17, down - 100 / Scal, mojiX, mojiY, mojisize, moji, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
         moji = Trim(Str(Abs(x16 - x19) * Scal))
         mojiY = down - 100 / Scal + oft / Scal
-        mojiX = (x16 + x19) / 2 - mojisize * Len(moji) / 2 / Scal
+        mojiX = (x16 + x19) / 2 - mojisize * Len(moji) / 2
         SnpoH(x16, down - oft / Scal, x19, down - oft / Scal, x16, down - 100 / Scal, mojiX, mojiY, mojisize, moji, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
         moji = Trim(Str(Abs(x3 - x7) * Scal))
         mojiY = up + 200 / Scal + oft / Scal

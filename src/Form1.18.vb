@@ -174,12 +174,12 @@ Partial Public Class Form1
 
         txt0 = Trim(Str(System.Math.Abs(x15 - x16) * Scal))
         hy0 = down - 100 / Scal + oft / Scal
-        hx0 = (x15 + x16) / 2 - mojisize * Len(txt0) / 2 / Scal
+        hx0 = (x15 + x16) / 2 - mojisize * Len(txt0) / 2
         SnpoH(x15, down - oft / Scal, x16, down - oft / Scal, x15, down - 100 / Scal, hx0, hy0, mojisize, txt0, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
 
         txt0 = Trim(Str(System.Math.Abs(x16 - x19) * Scal))
         hy0 = down - 100 / Scal + oft / Scal
-        hx0 = (x16 + x19) / 2 - mojisize * Len(txt0) / 2 / Scal
+        hx0 = (x16 + x19) / 2 - mojisize * Len(txt0) / 2
         SnpoH(x16, down - oft / Scal, x19, down - oft / Scal, x16, down - 100 / Scal, hx0, hy0, mojisize, txt0, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
 
         txt0 = Trim(Str(System.Math.Abs(x4 - x7) * Scal))
@@ -312,12 +312,12 @@ Partial Public Class Form1
 
         txt0 = Trim(Str(System.Math.Abs(x40 - x18) * Scal))
         hy0 = down - 200 / Scal + oft / Scal
-        hx0 = (x40 + x18) / 2 - mojisize * Len(txt0) / 2 / Scal
+        hx0 = (x40 + x18) / 2 - mojisize * Len(txt0) / 2
         SnpoH(x18, down - oft / Scal, x40, down - oft / Scal, x18, down - 200 / Scal, hx0, hy0, mojisize, txt0, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
 
         txt0 = Trim(Str(System.Math.Abs(x17 - x40) * Scal))
         hy0 = down - 100 / Scal + oft / Scal
-        hx0 = (x40 + x17) / 2 - mojisize * Len(txt0) / 2 / Scal
+        hx0 = (x40 + x17) / 2 - mojisize * Len(txt0) / 2
         SnpoH(x17, down - oft / Scal, x40, down - oft / Scal, x17, down - 100 / Scal, hx0, hy0, mojisize, txt0, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
 
         layer0("D-STR")
@@ -429,7 +429,7 @@ Partial Public Class Form1
 
             txt0 = Trim(Str(System.Math.Abs(x10 - x12) * Scal))
             hy0 = up + 200 / Scal + oft / Scal
-            hx0 = (x12 + x11) / 2 - mojisize * Len(txt0) / 2
+            hx0 = (x12 + x10) / 2 - mojisize * Len(txt0) / 2
             SnpoH(x10, up + oft / Scal, x12, up + oft / Scal, x10, up + 200 / Scal, hx0, hy0, mojisize, txt0, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
 
         End If

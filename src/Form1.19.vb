@@ -319,14 +319,14 @@ Partial Public Class Form1
         Moji = VB.Trim(Str(System.Math.Abs(x1 - x8) * Scal))
 
         midasi = down - 100 / Scal + oft / Scal
-        Hanni = (x1 + x8) / 2 - mojisize * Len(Moji) / 2 / Scal
+        Hanni = (x1 + x8) / 2 - mojisize * Len(Moji) / 2
 
         Call SnpoH(x1, down - oft / Scal, x8, down - oft / Scal, x1, down - 100 / Scal, Hanni, midasi, mojisize, Moji, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
 
         Moji = VB.Trim(Str(System.Math.Abs(x8 - x10) * Scal))
 
         midasi = down - 100 / Scal + oft / Scal
-        Hanni = (x8 + x10) / 2 - mojisize * Len(Moji) / 2 / Scal
+        Hanni = (x8 + x10) / 2 - mojisize * Len(Moji) / 2
 
         Call SnpoH(x8, down - oft / Scal, x10, down - oft / Scal, x8, down - 100 / Scal, Hanni, midasi, mojisize, Moji, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
 
@@ -334,7 +334,7 @@ Partial Public Class Form1
         Moji = VB.Trim(Str(System.Math.Abs(x9 - x10) * Scal))
 
         midasi = down - 200 / Scal + oft / Scal
-        Hanni = (x9 + x10) / 2 - mojisize * Len(Moji) / 2 / Scal
+        Hanni = (x9 + x10) / 2 - mojisize * Len(Moji) / 2
 
         Call SnpoH(x9, down - oft / Scal, x10, down - oft / Scal, x9, down - 200 / Scal, Hanni, midasi, mojisize, Moji, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
         '引き出し線

@@ -502,7 +502,7 @@ Partial Public Class Form1
                 Call Un.setUn("500", 620, 60, 450, 60, 530, 55, 60, 50, 20, 500, 500)
             End If
             If Syur2 = 8 Then
-                Call Un.setUn("600", 860, 70, 540, 70, 640, 55, 65, 50, 20, 600, 600)
+                Call Un.setUn("600", 740, 70, 540, 70, 640, 55, 65, 50, 20, 600, 600)
             End If
             If Syur2 = 9 Then
                 Call Un.setUn("700", 860, 80, 640, 80, 750, 70, 80, 50, 30, 700, 700)

@@ -323,7 +323,7 @@ Partial Public Class Form1
         Rosen = ((Trim(Str((Abs(x1 - x8) * Scal)))))
 
         Ya = down - 100 / Scal + oft / Scal
-        Xa = (x1 + x8) / 2 - mojisize * Len((Rosen)) / 2 / Scal
+        Xa = (x1 + x8) / 2 - mojisize * Len((Rosen)) / 2
 
         Call SnpoH(x1, down - oft / Scal, x8, down - oft / Scal, _
  x1, down - 100 / Scal, Xa, Ya, mojisize, Rosen, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
@@ -331,7 +331,7 @@ Partial Public Class Form1
         Rosen = ((Trim(Str((Abs(x8 - x10) * Scal)))))
 
         Ya = down - 100 / Scal + oft / Scal
-        Xa = (x8 + x10) / 2 - mojisize * Len((Rosen)) / 2 / Scal
+        Xa = (x8 + x10) / 2 - mojisize * Len((Rosen)) / 2
 
         Call SnpoH(x8, down - oft / Scal, x10, down - oft / Scal, _
  x8, down - 100 / Scal, Xa, Ya, mojisize, Rosen, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
@@ -339,7 +339,7 @@ Partial Public Class Form1
         Rosen = ((Trim(Str((Abs(x9 - x10) * Scal)))))
 
         Ya = down - 200 / Scal + oft / Scal
-        Xa = (x9 + x10) / 2 - mojisize * Len((Rosen)) / 2 / Scal
+        Xa = (x9 + x10) / 2 - mojisize * Len((Rosen)) / 2
 
         Call SnpoH(x9, down - oft / Scal, x10, down - oft / Scal, _
  x9, down - 200 / Scal, Xa, Ya, mojisize, Rosen, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
@@ -705,7 +705,7 @@ Partial Public Class Form1
         OrgX = X
         OrgY = Y
     End Sub
-    Public Sub tyokutyoku(ByVal a1 As Double, ByVal b1 As Double, ByVal a2 As Double, ByVal b2 As Double, ByVal X As Double, ByVal Y As Double)
+    Public Sub tyokutyoku(ByVal a1 As Double, ByVal b1 As Double, ByVal a2 As Double, ByVal b2 As Double, ByRef X As Double, ByRef Y As Double)
         ' This is the intersection of y = a1·x + b1 and y = a2·x + b2; parallel lines (a1 = a2)
         ' give no finite point.
         X = -(b1 - b2) / (a1 - a2)

@@ -163,7 +163,7 @@ Partial Public Class Form1
         '20090601
         '2009/05/28
         '2009/05/29
-        ARCDXF2(x1, y1, r1, Bang, Eang, Gasou, Thickness, col, OrgX, OrgY)
+        ARCDXF2(x1, y1, r1, Bang, Eang, Gasou, Thickness, Color, OrgX, OrgY)
 
     End Sub
     Public Sub en(ByVal x1 As Double, ByVal y1 As Double, ByVal r1 As Double, ByVal col As Integer, ByVal Orgx As Double, ByVal Orgy As Double)

@@ -405,7 +405,7 @@ Partial Public Class Form1
 
         '文字レイヤー
         PrintLine(fileno, 8)
-        PrintLine(fileno, Gasou)
+        PrintLine(fileno, gaso)
         '文字カラー
         PrintLine(fileno, 62)
         PrintLine(fileno, col)
@@ -440,7 +440,7 @@ Partial Public Class Form1
 
         '文字レイヤー
         PrintLine(fileno, 8)
-        PrintLine(fileno, Gasou)
+        PrintLine(fileno, gaso)
         '文字カラー
         PrintLine(fileno, 62)
         PrintLine(fileno, col)

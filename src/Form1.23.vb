@@ -137,7 +137,7 @@ Partial Public Class Form1
         Else
             ' Atan keeps the angle between -90 and 90, so the label is never upside down. For
             ' example, (0,0) to (100,100) gives 45.
-            fai1 = (Math.Atan((y1 - y2) / (x1 - x2))) * 180 / 3.1415692
+            fai1 = (Math.Atan((y1 - y2) / (x1 - x2))) * 180 / Pi
         End If
         '---------------------text--------------------
         mojisize = 15
@@ -181,7 +181,7 @@ Partial Public Class Form1
         If x1 = x2 Then
             fai1 = 90
         Else
-            fai1 = (Math.Atan((y1 - y2) / (x1 - x2))) * 180 / 3.1415692
+            fai1 = (Math.Atan((y1 - y2) / (x1 - x2))) * 180 / Pi
         End If
         '---------------------text--------------------
         layer0("D-STR-HTXT")

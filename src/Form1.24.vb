@@ -105,7 +105,7 @@ Partial Public Class Form1
             PrintLine(fileno, 41)
             PrintLine(fileno, 1.0#)
             PrintLine(fileno, 50)
-            PrintLine(fileno, 1.0#)
+            PrintLine(fileno, 0.0#)
             PrintLine(fileno, 71)
             PrintLine(fileno, 0)
             PrintLine(fileno, 42)

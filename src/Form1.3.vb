@@ -280,13 +280,13 @@ Partial Public Class Form1
 
         Sn1 = Trim(Str(Math.Abs(x17 - x16) * Scal))
         Chy = down - 100 / Scal + oft / Scal
-        Chx = (x17 + x16) / 2 - mojisize * Len(Sn1) / 2 / Scal
+        Chx = (x17 + x16) / 2 - mojisize * Len(Sn1) / 2
         SnpoH(x17, down - oft / Scal, x16, down - oft / Scal, x17, down - 100 / Scal,
             Chx, Chy, mojisize, Sn1, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
 
         Sn1 = Trim(Str(Math.Abs(x16 - x19) * Scal))
         Chy = down - 100 / Scal + oft / Scal
-        Chx = (x16 + x19) / 2 - mojisize * Len(Sn1) / 2 / Scal
+        Chx = (x16 + x19) / 2 - mojisize * Len(Sn1) / 2
         SnpoH(x16, down - oft / Scal, x19, down - oft / Scal, x16, down - 100 / Scal,
             Chx, Chy, mojisize, Sn1, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
 

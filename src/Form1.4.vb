@@ -99,7 +99,7 @@ Partial Public Class Form1
         y3 = y2
         s1 = Trim(Str(Math.Abs(x2 - x3) * Scal))
         Y = y1 - 0 / Scal + oft / Scal
-        X = (x2 + x3) / 2 - mojisize * Len(s1) / 2 / Scal
+        X = (x2 + x3) / 2 - mojisize * Len(s1) / 2
         Call SnpoH(x2, y2, x3, y3, x2, _
                       y2 - 0 / Scal, X, Y, mojisize, s1, "KANJI", _
                       Gasou, Thickness, col, OrgX, OrgY)
@@ -107,7 +107,7 @@ Partial Public Class Form1
         y4 = y1
         s1 = Trim(Str(Math.Abs(x3 - x4) * Scal))
         Y = y1 - 0 / Scal + oft / Scal
-        X = (x3 + x4) / 2 - mojisize * Len(s1) / 2 / Scal
+        X = (x3 + x4) / 2 - mojisize * Len(s1) / 2
         Call SnpoH(x3, y3, x4, y4, x3, _
                       y3 - 0 / Scal, X, Y, mojisize, s1, "KANJI", _
                       Gasou, Thickness, col, OrgX, OrgY)
@@ -115,7 +115,7 @@ Partial Public Class Form1
         y5 = y4
         s1 = Trim(Str(Math.Abs(x4 - x5) * Scal))
         Y = y4 - 0 / Scal + oft / Scal
-        X = (x4 + x5) / 2 - mojisize * Len(s1) / 2 / Scal
+        X = (x4 + x5) / 2 - mojisize * Len(s1) / 2
         Call SnpoH(x4, y4, x5, y5, x4, _
                        y5 - 0 / Scal, X, Y, mojisize, s1, "KANJI", _
                        Gasou, Thickness, col, OrgX, OrgY)
@@ -160,13 +160,13 @@ Partial Public Class Form1
         col, OrgX, OrgY)
         s1 = Trim(Str(Math.Abs(x17 - x16) * Scal))
         Y = down - 100 / Scal + oft / Scal
-        X = (x17 + x16) / 2 - mojisize * Len(s1) / 2 / Scal
+        X = (x17 + x16) / 2 - mojisize * Len(s1) / 2
         Call SnpoH(x17, down - oft / Scal, x16, down - oft / Scal, x17, _
         down - 100 / Scal, X, Y, mojisize, s1, "KANJI", Gasou, Thickness, _
         col, OrgX, OrgY)
         s1 = Trim(Str(Math.Abs(x16 - x19) * Scal))
         Y = down - 100 / Scal + oft / Scal
-        X = (x16 + x19) / 2 - mojisize * Len(s1) / 2 / Scal
+        X = (x16 + x19) / 2 - mojisize * Len(s1) / 2
         Call SnpoH(x16, down - oft / Scal, x19, down - oft / Scal, x16, _
         down - 100 / Scal, X, Y, mojisize, s1, "KANJI", Gasou, Thickness, _
         col, OrgX, OrgY)
@@ -174,7 +174,7 @@ Partial Public Class Form1
         ' margin dimensions.
         s1 = Trim(Str(Math.Abs(x20 - x19) * Scal))
         Y = down - 200 / Scal + oft / Scal
-        X = (x20 + x19) / 2 - mojisize * Len(s1) / 2 / Scal
+        X = (x20 + x19) / 2 - mojisize * Len(s1) / 2
         Call SnpoH(x20, down - oft / Scal, x19, down - oft / Scal, x20, _
         down - 200 / Scal, X, Y, mojisize, s1, "KANJI", Gasou, _
         Thickness, col, OrgX, OrgY)
@@ -507,7 +507,7 @@ Partial Public Class Form1
             s1 = Trim(Str(Math.Abs(jj) * Scal))
             Y = up + 100 / Scal + oft / Scal
 
-            X = (x10 + x10 + jj) / 2 - mojisize * Len(s1) / 2 / Scal
+            X = (x10 + x10 + jj) / 2 - mojisize * Len(s1) / 2
             Call SnpoH(x10, up + oft / Scal, x10 + jj, up + oft / Scal, x10, up + 100 / Scal, X, Y, mojisize, s1, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
         End If
 
@@ -519,13 +519,13 @@ Partial Public Class Form1
         If jj <> 0 Then
             s1 = Trim(Str(Math.Abs(jj) * Scal))
             Y = up + 100 / Scal + oft / Scal
-            X = (x13 - jj + x13) / 2 - mojisize * Len(s1) / 2 / Scal
+            X = (x13 - jj + x13) / 2 - mojisize * Len(s1) / 2
             Call SnpoH(x13 - jj, up + oft / Scal, x13, up + oft / Scal, x13 - jj, up + 100 / Scal, X, Y, mojisize, s1, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
         End If
 
         s1 = Trim(Str(Math.Abs(x13 - x16) * Scal))
         Y = up + 100 / Scal + oft / Scal
-        X = (x13 + x16) / 2 - mojisize * Len(s1) / 2 / Scal
+        X = (x13 + x16) / 2 - mojisize * Len(s1) / 2
         Call SnpoH(x13, up + oft / Scal, x16, up + oft / Scal, x13, up + 100 / Scal, X, Y, mojisize, s1, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
 
 
@@ -714,7 +714,7 @@ Partial Public Class Form1
 
         s1 = Trim(Str(Math.Abs(x9 - x16) * Scal))
         Y = rr + 200 / Scal + oft / Scal
-        X = (x9 + x16) / 2 - mojisize * Len(s1) / 2 / Scal
+        X = (x9 + x16) / 2 - mojisize * Len(s1) / 2
         Call SnpoH(x9, rr + oft / Scal, x16, rr + oft / Scal, x9, rr + 200 / Scal + oft / Scal, X, Y, mojisize, s1, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
 
         If jj <> 0 Then
@@ -915,12 +915,12 @@ Partial Public Class Form1
 
         s1 = " "
         Y = up + 100 / Scal + oft / Scal
-        X = (x11 + x12) / 2 - mojisize * Len(s1) / 2 / Scal
+        X = (x11 + x12) / 2 - mojisize * Len(s1) / 2
         Call SnpoH(x30 + 100 / Scal, y17 + 70 / Scal + 100 / Scal, x30 + 300 / Scal, y17 + 70 / Scal + 100 / Scal, x30 + 100 / Scal, y17 + 70 / Scal + 100 / Scal, X, Y, mojisize, s1, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
 
         s1 = " "
         Y = up + 100 / Scal + oft / Scal
-        X = (x11 + x12) / 2 - mojisize * Len(s1) / 2 / Scal
+        X = (x11 + x12) / 2 - mojisize * Len(s1) / 2
         Call SnpoH(x30 + 300 / Scal, y17 + 70 / Scal + 100 / Scal, x30 + 500 / Scal, y17 + 70 / Scal + 100 / Scal, x30 + 300 / Scal, y17 + 70 / Scal + 100 / Scal, X, Y, mojisize, s1, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
 
 
@@ -928,12 +928,12 @@ Partial Public Class Form1
 
         s1 = " "
         Y = up + 100 / Scal + oft / Scal
-        X = (x11 + x12) / 2 - mojisize * Len(s1) / 2 / Scal
+        X = (x11 + x12) / 2 - mojisize * Len(s1) / 2
         Call SnpoH(x30 + 100 / Scal + 13 / Scal, y15 - 70 / Scal - 100 / Scal, x30 + 300 / Scal + 13 / Scal, y15 - 70 / Scal - 100 / Scal, x30 + 100 / Scal + 13 / Scal, y15 - 70 / Scal - 100 / Scal, X, Y, mojisize, s1, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
 
         s1 = " "
         Y = up + 100 / Scal + oft / Scal
-        X = (x11 + x12) / 2 - mojisize * Len(s1) / 2 / Scal
+        X = (x11 + x12) / 2 - mojisize * Len(s1) / 2
         Call SnpoH(x30 + 300 / Scal + 13 / Scal, y15 - 70 / Scal - 100 / Scal, x30 + 500 / Scal + 13 / Scal, y15 - 70 / Scal - 100 / Scal, x30 + 300 / Scal + 13 / Scal, y15 - 70 / Scal - 100 / Scal, X, Y, mojisize, s1, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
         '--
         FXa(1) = x30 + 400 / Scal

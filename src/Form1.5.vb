@@ -82,19 +82,19 @@ Partial Public Class Form1
         DIMy = y1 - 0 / Scal + oft / Scal
         ' The label start is moved left by half its estimated width, mojisize per character, so
         ' the text centres on the span.
-        DIMx = (x2 + x3) / 2 - mojisize * Len(MOJI) / 2 / Scal
+        DIMx = (x2 + x3) / 2 - mojisize * Len(MOJI) / 2
         Call SnpoH(x2, y2, x3, y3, x2, y2 - 0 / Scal, DIMx, DIMy, mojisize, MOJI, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
         x4 = d1 / 2
         y4 = y1
         MOJI = Trim(Str(Math.Abs(x3 - x4) * Scal))
         DIMy = y1 - 0 / Scal + oft / Scal
-        DIMx = (x3 + x4) / 2 - mojisize * Len(MOJI) / 2 / Scal
+        DIMx = (x3 + x4) / 2 - mojisize * Len(MOJI) / 2
         Call SnpoH(x3, y3, x4, y4, x3, y3 - 0 / Scal, DIMx, DIMy, mojisize, MOJI, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
         x5 = x4 + t1
         y5 = y4
         MOJI = Trim(Str(Math.Abs(x4 - x5) * Scal))
         DIMy = y4 - 0 / Scal + oft / Scal
-        DIMx = (x4 + x5) / 2 - mojisize * Len(MOJI) / 2 / Scal
+        DIMx = (x4 + x5) / 2 - mojisize * Len(MOJI) / 2
         Call SnpoH(x4, y4, x5, y5, x4, y5 - 0 / Scal, DIMx, DIMy, mojisize, MOJI, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
 
         Call layer0("D-STR")
@@ -127,15 +127,15 @@ Partial Public Class Form1
         Call SnpoH(x20, down - oft / Scal, x17, down - oft / Scal, x20, down - 100 / Scal, DIMx, DIMy, mojisize, MOJI, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
         MOJI = Trim(Str(Math.Abs(x17 - x16) * Scal))
         DIMy = down - 100 / Scal + oft / Scal
-        DIMx = (x17 + x16) / 2 - mojisize * Len(MOJI) / 2 / Scal
+        DIMx = (x17 + x16) / 2 - mojisize * Len(MOJI) / 2
         Call SnpoH(x17, down - oft / Scal, x16, down - oft / Scal, x17, down - 100 / Scal, DIMx, DIMy, mojisize, MOJI, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
         MOJI = Trim(Str(Math.Abs(x16 - x19) * Scal))
         DIMy = down - 100 / Scal + oft / Scal
-        DIMx = (x16 + x19) / 2 - mojisize * Len(MOJI) / 2 / Scal
+        DIMx = (x16 + x19) / 2 - mojisize * Len(MOJI) / 2
         Call SnpoH(x16, down - oft / Scal, x19, down - oft / Scal, x16, down - 100 / Scal, DIMx, DIMy, mojisize, MOJI, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
         MOJI = Trim(Str(Math.Abs(x20 - x19) * Scal))
         DIMy = down - 200 / Scal + oft / Scal
-        DIMx = (x20 + x19) / 2 - mojisize * Len(MOJI) / 2 / Scal
+        DIMx = (x20 + x19) / 2 - mojisize * Len(MOJI) / 2
         Call SnpoH(x20, down - oft / Scal, x19, down - oft / Scal, x20, down - 200 / Scal, DIMx, DIMy, mojisize, MOJI, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
         MOJI = Trim(Str(Math.Abs(y20 - y17) * Scal))
         DIMx = lft - 200 / Scal - oft / Scal
@@ -304,6 +304,8 @@ Partial Public Class Form1
             y12 = y20
             Call dots(x20, y20, CInt(13 / Scal), OrgX, OrgY)
         Next
+        ' With jj = 0 the last pitch bar is the end bar; the jj block below moves x13 on by jj.
+        x13 = x12
         ' With jj nonzero the last bar lies jj beyond the last pitch bar, which mirrors the first
         ' offset at the left end.
         If jj <> 0 Then
@@ -324,27 +326,27 @@ Partial Public Class Form1
         Call SnpoH(x9, up + oft / Scal, x10, up + oft / Scal, x9, up + 100 / Scal, DIMx, DIMy, mojisize, MOJI, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
         MOJI = Trim(Str(Math.Abs(x10 - x11) * Scal))
         DIMy = up + 100 / Scal + oft / Scal
-        DIMx = (x10 + x11) / 2 - mojisize * Len(MOJI) / 2 / Scal
+        DIMx = (x10 + x11) / 2 - mojisize * Len(MOJI) / 2
         Call SnpoH(x10, up + oft / Scal, x11, up + oft / Scal, x10, up + 100 / Scal, DIMx, DIMy, mojisize, MOJI, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
         MOJI = Trim(Str(Math.Abs(x11 - x12) * Scal))
         DIMy = up + 100 / Scal + oft / Scal
-        DIMx = (x11 + x12) / 2 - mojisize * Len(MOJI) / 2 / Scal
+        DIMx = (x11 + x12) / 2 - mojisize * Len(MOJI) / 2
         Call SnpoH(x11, up + oft / Scal, x12, up + oft / Scal, x11, up + 100 / Scal, DIMx, DIMy, mojisize, MOJI, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
         ' When jj is zero the last pitch bar is the end bar, so the chain runs straight from x12
         ' to the right face x16.
         If jj <> 0 Then
             MOJI = Trim(Str(Math.Abs(x12 - x13) * Scal))
             DIMy = up + 100 / Scal + oft / Scal
-            DIMx = (x12 + x13) / 2 - mojisize * Len(MOJI) / 2 / Scal
+            DIMx = (x12 + x13) / 2 - mojisize * Len(MOJI) / 2
             Call SnpoH(x12, up + oft / Scal, x13, up + oft / Scal, x12, up + 100 / Scal, DIMx, DIMy, mojisize, MOJI, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
             MOJI = Trim(Str(Math.Abs(x13 - x16) * Scal))
             DIMy = up + 100 / Scal + oft / Scal
-            DIMx = (x13 + x16) / 2 - mojisize * Len(MOJI) / 2 / Scal
+            DIMx = (x13 + x16) / 2 - mojisize * Len(MOJI) / 2
             Call SnpoH(x13, up + oft / Scal, x16, up + oft / Scal, x13, up + 100 / Scal, DIMx, DIMy, mojisize, MOJI, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
         Else
             MOJI = Trim(Str(Math.Abs(x12 - x16) * Scal))
             DIMy = up + 100 / Scal + oft / Scal
-            DIMx = (x12 + x16) / 2 - mojisize * Len(MOJI) / 2 / Scal
+            DIMx = (x12 + x16) / 2 - mojisize * Len(MOJI) / 2
             Call SnpoH(x12, up + oft / Scal, x16, up + oft / Scal, x12, up + 100 / Scal, DIMx, DIMy, mojisize, MOJI, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
         End If
 
@@ -494,7 +496,7 @@ Partial Public Class Form1
         Call SnpoV(lft - oft / Scal, y26, lft - oft / Scal, y27, lft - 200 / Scal, y26, DIMx, DIMy, mojisize, MOJI, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
         MOJI = Trim(Str(Math.Abs(x9 - x16) * Scal))
         DIMy = yTop + 200 / Scal + oft / Scal
-        DIMx = (x9 + x16) / 2 - mojisize * Len(MOJI) / 2 / Scal
+        DIMx = (x9 + x16) / 2 - mojisize * Len(MOJI) / 2
         Call SnpoH(x9, yTop + oft / Scal, x16, yTop + oft / Scal, x9, yTop + 200 / Scal + oft / Scal, DIMx, DIMy, mojisize, MOJI, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
         If jj <> 0 Then
             Call heikosunp2(x10, (y26 + y27) / 2, 0 / Scal, 0 / Scal, jj, 1, 1, OrgX, OrgY)
@@ -638,11 +640,11 @@ Partial Public Class Form1
         Call layer0("D-STR-DIM")
         MOJI = " "
         DIMy = up + 100 / Scal + oft / Scal
-        DIMx = (x11 + x12) / 2 - mojisize * Len(MOJI) / 2 / Scal
+        DIMx = (x11 + x12) / 2 - mojisize * Len(MOJI) / 2
         Call SnpoH(x30 + 100 / Scal, y17 + 70 / Scal + 130 / Scal, x30 + 500 / Scal, y17 + 70 / Scal + 130 / Scal, x30 + 100 / Scal, y17 + 70 / Scal + 130 / Scal, DIMx, DIMy, mojisize, MOJI, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
         MOJI = " "
         DIMy = up + 100 / Scal + oft / Scal
-        DIMx = (x11 + x12) / 2 - mojisize * Len(MOJI) / 2 / Scal
+        DIMx = (x11 + x12) / 2 - mojisize * Len(MOJI) / 2
         Call SnpoH(x30 + 100 / Scal + 13 / Scal, y15 - 70 / Scal - 130 / Scal, x30 + 500 / Scal + 13 / Scal, y15 - 70 / Scal - 130 / Scal, x30 + 100 / Scal + 13 / Scal, y15 - 70 / Scal - 130 / Scal, DIMx, DIMy, mojisize, MOJI, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
         ptX(1) = x30 + 400 / Scal
         ptY(1) = y15 - 70 / Scal - 130 / Scal

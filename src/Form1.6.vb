@@ -316,19 +316,19 @@ Partial Public Class Form1
 
         ss = VB.Trim(VB.Str(Math.Abs(x17 - x16) * Scal))
         y9 = down - 100 / Scal + oft / Scal
-        x9 = (x17 + x16) / 2 - mojisize * VB.Len(ss) / 2 / Scal
+        x9 = (x17 + x16) / 2 - mojisize * VB.Len(ss) / 2
         SnpoH(x17, down - oft / Scal, x16, down - oft / Scal, x17, down - 100 / Scal, x9, y9, mojisize, ss, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
 
         ss = VB.Trim(VB.Str(Math.Abs(x16 - x19) * Scal))
         y9 = down - 100 / Scal + oft / Scal
-        x9 = (x16 + x19) / 2 - mojisize * VB.Len(ss) / 2 / Scal
+        x9 = (x16 + x19) / 2 - mojisize * VB.Len(ss) / 2
         SnpoH(x16, down - oft / Scal, x19, down - oft / Scal, x16, down - 100 / Scal, x9, y9, mojisize, ss, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
 
         ss = VB.Trim(VB.Str(Math.Abs(x20 - x19) * Scal))
         ' The overall width sits one row further out (200) than the partial widths (100), so the
         ' lines do not overlap.
         y9 = down - 200 / Scal + oft / Scal
-        x9 = (x20 + x19) / 2 - mojisize * VB.Len(ss) / 2 / Scal
+        x9 = (x20 + x19) / 2 - mojisize * VB.Len(ss) / 2
         SnpoH(x20, down - oft / Scal, x19, down - oft / Scal, x20, down - 200 / Scal, x9, y9, mojisize, ss, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
 
         '左の文字
@@ -360,7 +360,7 @@ Partial Public Class Form1
         y3 = y2
         ss = VB.Trim(VB.Str(Math.Abs(x2 - x3) * Scal))
         y9 = y1 - 0 / Scal + oft / Scal
-        x9 = (x2 + x3) / 2 - mojisize * VB.Len(ss) / 2 / Scal
+        x9 = (x2 + x3) / 2 - mojisize * VB.Len(ss) / 2
         SnpoH(x2, y2, x3, y3, x2, y2 - 0 / Scal, x9, y9, mojisize, ss, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
 
         ' This is the right inner wall only because x1 is 0.
@@ -368,14 +368,14 @@ Partial Public Class Form1
         y4 = y1
         ss = VB.Trim(VB.Str(Math.Abs(x3 - x4) * Scal))
         y9 = y1 - 0 / Scal + oft / Scal
-        x9 = (x3 + x4) / 2 - mojisize * VB.Len(ss) / 2 / Scal
+        x9 = (x3 + x4) / 2 - mojisize * VB.Len(ss) / 2
         SnpoH(x3, y3, x4, y4, x3, y3 - 0 / Scal, x9, y9, mojisize, ss, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
 
         x5 = x4 + t1
         y5 = y4
         ss = VB.Trim(VB.Str(Math.Abs(x4 - x5) * Scal))
         y9 = y4 - 0 / Scal + oft / Scal
-        x9 = (x4 + x5) / 2 - mojisize * VB.Len(ss) / 2 / Scal
+        x9 = (x4 + x5) / 2 - mojisize * VB.Len(ss) / 2
         SnpoH(x4, y4, x5, y5, x4, y5 - 0 / Scal, x9, y9, mojisize, ss, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
 
         '平鉄筋

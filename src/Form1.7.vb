@@ -164,19 +164,19 @@ Partial Public Class Form1
 		
 		moji = Trim(Str(Math.Abs(x17 - x16) * Scal)) '寸法値
 		ypoint = down - 100 / Scal + oft / Scal '寸法線の高さ位置
-		xpoint = (x17 + x16) / 2 - mojisize * Len(moji) / 2 / Scal '寸法線の横位置
+		xpoint = (x17 + x16) / 2 - mojisize * Len(moji) / 2 '寸法線の横位置
 		
 		Call SnpoH(x17, down - oft / Scal, x16, down - oft / Scal, x17, down - 100 / Scal, xpoint, ypoint, mojisize, moji, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
 		
 		moji = Trim(Str(Math.Abs(x16 - x19) * Scal)) '寸法値
 		ypoint = down - 100 / Scal + oft / Scal '寸法線の高さ位置
-		xpoint = (x16 + x19) / 2 - mojisize * Len(moji) / 2 / Scal '寸法線の横位置
+		xpoint = (x16 + x19) / 2 - mojisize * Len(moji) / 2 '寸法線の横位置
 		
 		Call SnpoH(x16, down - oft / Scal, x19, down - oft / Scal, x16, down - 100 / Scal, xpoint, ypoint, mojisize, moji, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
 		
 		moji = Trim(Str(Math.Abs(x20 - x19) * Scal)) '寸法値
 		ypoint = down - 200 / Scal + oft / Scal '寸法線の高さ位置
-		xpoint = (x20 + x19) / 2 - mojisize * Len(moji) / 2 / Scal '寸法線の横位置
+		xpoint = (x20 + x19) / 2 - mojisize * Len(moji) / 2 '寸法線の横位置
 		
 		Call SnpoH(x20, down - oft / Scal, x19, down - oft / Scal, x20, down - 200 / Scal, xpoint, ypoint, mojisize, moji, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
 		
@@ -524,19 +524,19 @@ Partial Public Class Form1
 		
 		moji = Trim(Str(Math.Abs(x17 - x16) * Scal)) '寸法値
 		ypoint = down - 100 / Scal + oft / Scal '寸法線の高さ位置
-		xpoint = (x17 + x16) / 2 - mojisize * Len(moji) / 2 / Scal '寸法線の横位置
+		xpoint = (x17 + x16) / 2 - mojisize * Len(moji) / 2 '寸法線の横位置
 		
 		Call SnpoH(x17, down - oft / Scal, x16, down - oft / Scal, x17, down - 100 / Scal, xpoint, ypoint, mojisize, moji, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
 		
 		moji = Trim(Str(Math.Abs(x16 - x19) * Scal)) '寸法値
 		ypoint = down - 100 / Scal + oft / Scal '寸法線の高さ位置
-		xpoint = (x16 + x19) / 2 - mojisize * Len(moji) / 2 / Scal '寸法線の横位置
+		xpoint = (x16 + x19) / 2 - mojisize * Len(moji) / 2 '寸法線の横位置
 		
 		Call SnpoH(x16, down - oft / Scal, x19, down - oft / Scal, x16, down - 100 / Scal, xpoint, ypoint, mojisize, moji, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
 		
 		moji = Trim(Str(Math.Abs(x20 - x19) * Scal)) '寸法値
 		ypoint = down - 200 / Scal + oft / Scal '寸法線の高さ位置
-		xpoint = (x20 + x19) / 2 - mojisize * Len(moji) / 2 / Scal '寸法線の横位置
+		xpoint = (x20 + x19) / 2 - mojisize * Len(moji) / 2 '寸法線の横位置
 		
 		Call SnpoH(x20, down - oft / Scal, x19, down - oft / Scal, x20, down - 200 / Scal, xpoint, ypoint, mojisize, moji, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
 		
@@ -575,7 +575,7 @@ Partial Public Class Form1
 		y3 = y2
 		moji = Trim(Str(Math.Abs(x2 - x3) * Scal)) '寸法値
 		ypoint = y1 - 0 / Scal + oft / Scal '寸法線の高さ位置
-		xpoint = (x2 + x3) / 2 - mojisize * Len(moji) / 2 / Scal '寸法線の横位置
+		xpoint = (x2 + x3) / 2 - mojisize * Len(moji) / 2 '寸法線の横位置
 		
 		' An offset of 0 puts the dimension line on the centre line itself, with the text oft
 		' above it.
@@ -585,7 +585,7 @@ Partial Public Class Form1
 		y4 = y1
 		moji = Trim(Str(Math.Abs(x3 - x4) * Scal)) '寸法値
 		ypoint = y1 - 0 / Scal + oft / Scal '寸法線の高さ位置
-		xpoint = (x3 + x4) / 2 - mojisize * Len(moji) / 2 / Scal '寸法線の横位置
+		xpoint = (x3 + x4) / 2 - mojisize * Len(moji) / 2 '寸法線の横位置
 		
 		Call SnpoH(x3, y3, x4, y4, x3, y3 - 0 / Scal, xpoint, ypoint, mojisize, moji, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
 		
@@ -593,7 +593,7 @@ Partial Public Class Form1
 		y5 = y4
 		moji = Trim(Str(Math.Abs(x4 - x5) * Scal)) '寸法値
 		ypoint = y4 - 0 / Scal + oft / Scal  '寸法線の高さ位置
-		xpoint = (x4 + x5) / 2 - mojisize * Len(moji) / 2 / Scal '寸法線の横位置
+		xpoint = (x4 + x5) / 2 - mojisize * Len(moji) / 2 '寸法線の横位置
 		
 		Call SnpoH(x4, y4, x5, y5, x4, y5 - 0 / Scal, xpoint, ypoint, mojisize, moji, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
 		

@@ -117,18 +117,18 @@ Partial Public Class Form1
 
         strs = Trim(Str(Abs(x17 - x16) * Scal))
         mojipos = down - 100 / Scal + oft / Scal
-        haba = (x17 + x16) / 2 - mojisize * Len(strs) / 2 / Scal
+        haba = (x17 + x16) / 2 - mojisize * Len(strs) / 2
         SnpoH(x17, down - oft / Scal, x16, down - oft / Scal, x17, down - 100 / Scal, haba, mojipos, mojisize, strs, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
 
         strs = Trim(Str(Abs(x16 - x19) * Scal))
         mojipos = down - 100 / Scal + oft / Scal
-        haba = (x16 + x19) / 2 - mojisize * Len(strs) / 2 / Scal
+        haba = (x16 + x19) / 2 - mojisize * Len(strs) / 2
         SnpoH(x16, down - oft / Scal, x19, down - oft / Scal, x16, down - 100 / Scal, haba, mojipos, mojisize, strs, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
 
         ' The total bed width b22 sits one tier further out than the three partial widths.
         strs = Trim(Str(Abs(x20 - x19) * Scal))
         mojipos = down - 200 / Scal + oft / Scal
-        haba = (x20 + x19) / 2 - mojisize * Len(strs) / 2 / Scal
+        haba = (x20 + x19) / 2 - mojisize * Len(strs) / 2
         SnpoH(x20, down - oft / Scal, x19, down - oft / Scal, x20, down - 200 / Scal, haba, mojipos, mojisize, strs, "KANJI", Gasou, Thickness, col, OrgX, OrgY)
 
         strs = Trim(Str(Abs(y20 - y17) * Scal))
@@ -338,7 +338,7 @@ Partial Public Class Form1
 
         ' This is the bed width in metres times the 10 m length; for example, a Kisohaba of 1200
         ' gives "1.2×10.0".
-        strs = Trim(Format(Kisohaba / 1000, "0.0") & "×" & Format(10.0, "0.0"))
+        strs = Trim(Format(Kisohaba / 1000, "0.000") & "×" & Format(10.0, "0.0"))
         mojipos = 80.5
         haba = 125 - mojisize * Len(strs) / 2
         kaku = 0
@@ -388,7 +388,7 @@ Partial Public Class Form1
 
         mojisize = 2.5
         Heights = mojisize
-        strs = Trim(Format(Kisohaba / 1000, "0.0") & "×" & Format(10.0, "0.0"))
+        strs = Trim(Format(Kisohaba / 1000, "0.000") & "×" & Format(10.0, "0.0"))
         mojipos = 73
         haba = 125 - mojisize * Len(strs) / 2
         kaku = 0

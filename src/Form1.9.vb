@@ -60,7 +60,7 @@ Partial Public Class Form1
         Titles2(itemx, itemy, (itemx + 10), itemy, Heights, kaku, txt, style, OrgX, OrgY)
 
         '物量                                 ****************************************************************************************************************
-        txt = Trim(Format(Kisohaba / 1000, "0.0") & "×" & Format(10, "0.0"))
+        txt = Trim(Format(Kisohaba / 1000, "0.000") & "×" & Format(10, "0.0"))
         itemy = 95.5 : itemx = 125 - (mojisize * Len(txt)) / 2
 		kaku = 0 : style = "KANJI"
         Titles2(itemx, itemy, (itemx + 10), itemy, Heights, kaku, txt, style, OrgX, OrgY)
@@ -103,7 +103,7 @@ Partial Public Class Form1
 		'物量                                 ****************************************************************************************************************
 		mojisize = 2.5
 		Heights = mojisize
-		txt = Trim(Format(Kisohaba / 1000, "0.0") & "×" & Format(10, "0.0"))
+		txt = Trim(Format(Kisohaba / 1000, "0.000") & "×" & Format(10, "0.0"))
 		itemy = 88 : itemx = 125 - (mojisize * Len(txt)) / 2
 		kaku = 0 : style = "KANJI"
         Titles2(itemx, itemy, (itemx + 10), itemy, Heights, kaku, txt, style, OrgX, OrgY)
