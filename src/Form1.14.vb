@@ -478,6 +478,7 @@ Partial Public Class Form1
         Call layer0("D-TTL-TXT")
 
         Heights = 3
+        iHeights = CInt(Heights)
 
         'タイトル
 

@@ -352,7 +352,7 @@ Partial Public Class Form1
 
         txt = Trim(Str(Abs(x16 - x15) * Scal))
         pt_y = aa - 100 / Scal + oft / Scal
-        pt_x = (x16 + x15) / 2 - mojisize * Len(txt) / 2 / Scal
+        pt_x = (x16 + x15) / 2 - mojisize * Len(txt) / 2
         SnpoH(x15, y15 - oft / Scal, _
               x16, y16 - oft / Scal, _
               x15, _
@@ -361,7 +361,7 @@ Partial Public Class Form1
 
         txt = Trim(Str(Abs(x16 - x19) * Scal))
         pt_y = aa - 100 / Scal + oft / Scal
-        pt_x = (x16 + x19) / 2 - mojisize * Len(txt) / 2 / Scal
+        pt_x = (x16 + x19) / 2 - mojisize * Len(txt) / 2
         SnpoH(x16, y16 - oft / Scal, _
               x19, y19 - oft / Scal, _
               x16, _

@@ -620,7 +620,7 @@ Partial Public Class Form1
         PrintLine(fileno, 10.0#)
 
         PrintLine(fileno, 6)
-        PrintLine(fileno, "HIDDEN")
+        PrintLine(fileno, "CONTINUOUS")
 
         'センター座標
         PrintLine(fileno, 10)
