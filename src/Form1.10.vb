@@ -77,8 +77,8 @@ Partial Public Class Form1
         style = "KANJI"
         Titles2(Xs, Ys, Xs + 10, Ys, Heights, kaku, ClipString, style, OrgX, OrgY)
 
-        ' The width is converted from mm to m and rounded to one decimal while the quantity keeps
-        ' three, so 1234 mm shows "1.2×10.0" beside 12.340.
+        ' The width is converted from mm to m and shown to three decimals like the quantity, so
+        ' 1234 mm shows "1.234×10.0" beside 12.340.
         ClipString = Trim$(Format(Kisohaba / 1000, "0.000") + "×" + Format(10, "0.0"))
         Ys = 95.5
         Xs = 125 - mojisize * Len(ClipString) / 2

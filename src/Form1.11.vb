@@ -49,8 +49,7 @@ Partial Public Class Form1
         style = "KANJI"
         Titles2(x, y, x + 10, y, Heights, kaku, tt, style, OrgX, OrgY)
 
-        ' The working shows widths to one decimal while the quantity uses three, so the two can
-        ' differ in the last shown digit.
+        ' The working shows widths to three decimals, like the quantity.
         tt = Trim(Format(Kisohaba / 1000, "0.000") & "×" & Format(10, "0.0"))
         y = 80.5
         x = 125 - (mojisize * Len(tt)) / 2
