@@ -308,9 +308,9 @@ Partial Public Class Form1
         style = "KANJI"
         Titles2(x, y, x + 10, y, Heights, kaku, moji, style, OrgX, OrgY)
 
-        ' Kisohaba is taken as millimetres. A value of 600 shows "0.6×10.0", and the quantity row
-        ' shows 6.0 m2.
-        moji = Trim(Format(Kisohaba / 1000.0, "0.0") + "×" + Format(10.0, "0.0"))
+        ' Kisohaba is taken as millimetres. The width shows three decimals, so that a value of 650
+        ' shows "0.650×10.0" and agrees with the quantity row, 6.5 m2.
+        moji = Trim(Format(Kisohaba / 1000.0, "0.000") + "×" + Format(10.0, "0.0"))
         y = 80.5
         x = 125 - mojisize * Len(moji) / 2
         kaku = 0
@@ -350,7 +350,7 @@ Partial Public Class Form1
         Titles2(x, y, x + 10, y, Heights, kaku, moji, style, OrgX, OrgY)
 
 
-        moji = Trim(Format(Kisohaba / 1000.0, "0.0") + "×" + Format(10.0, "0.0"))
+        moji = Trim(Format(Kisohaba / 1000.0, "0.000") + "×" + Format(10.0, "0.0"))
         y = 73
         x = 125 - mojisize * Len(moji) / 2
         kaku = 0
