@@ -20,8 +20,8 @@ Partial Public Class Form1
         Dim P2RC As P2RC
         Dim P2PC As P2PC
         Dim P4 As P4
-        Dim P1 As PL1
-        Dim P2 As PL2
+        Dim PL1 As PL1
+        Dim PL2 As PL2
         Dim stone As Blk
         Dim Pu2 As Pu2
         Dim Pu3 As Pu3
@@ -1217,50 +1217,50 @@ Partial Public Class Form1
         If Syur = 14 Then
             Call waku()
             If Syur2 = 1 Then
-                Call P1.setPL1("PL1-B500-H150-T150", 500, 150, 150, 715, 150, 15, 815, 200, 60, 370, 0.802, 2.1, 8.15, "A 16.5")
+                Call PL1.setPL1("PL1-B500-H150-T150", 500, 150, 150, 715, 150, 15, 815, 200, 60, 370, 0.802, 2.1, 8.15, "A 16.5")
             End If
             If Syur2 = 2 Then
-                Call P1.setPL1("PL1-B500-H150-T200", 500, 150, 200, 715, 150, 15, 815, 200, 110, 420, 1.16, 3.1, 8.15, "A 16.5")
+                Call PL1.setPL1("PL1-B500-H150-T200", 500, 150, 200, 715, 150, 15, 815, 200, 110, 420, 1.16, 3.1, 8.15, "A 16.5")
             End If
             If Syur2 = 3 Then
-                Call P1.setPL1("PL1-B500-H150-T250", 500, 150, 250, 715, 150, 15, 815, 200, 160, 470, 1.517, 4.1, 8.15, "A 16.5")
+                Call PL1.setPL1("PL1-B500-H150-T250", 500, 150, 250, 715, 150, 15, 815, 200, 160, 470, 1.517, 4.1, 8.15, "A 16.5")
             End If
             If Syur2 = 4 Then
-                Call P1.setPL1("PL1-B500-H200-T150", 500, 200, 150, 750, 180, 20, 850, 250, 60, 420, 0.823, 2.1, 8.5, "B 16.5")
+                Call PL1.setPL1("PL1-B500-H200-T150", 500, 200, 150, 750, 180, 20, 850, 250, 60, 420, 0.823, 2.1, 8.5, "B 16.5")
             End If
             If Syur2 = 5 Then
-                Call P1.setPL1("PL1-B500-H200-T200", 500, 200, 200, 750, 180, 20, 850, 250, 110, 470, 1.198, 3.1, 8.5, "B 16.5")
+                Call PL1.setPL1("PL1-B500-H200-T200", 500, 200, 200, 750, 180, 20, 850, 250, 110, 470, 1.198, 3.1, 8.5, "B 16.5")
             End If
             If Syur2 = 6 Then
-                Call P1.setPL1("PL1-B500-H200-T250", 500, 200, 250, 750, 180, 20, 850, 250, 160, 520, 1.573, 4.1, 8.5, "B 16.5")
+                Call PL1.setPL1("PL1-B500-H200-T250", 500, 200, 250, 750, 180, 20, 850, 250, 160, 520, 1.573, 4.1, 8.5, "B 16.5")
             End If
             If Syur2 = 7 Then
-                Call P1.setPL1("PL1-B500-H250-T150", 500, 250, 150, 755, 180, 25, 855, 300, 60, 470, 0.826, 2.1, 8.55, "C 16.5")
+                Call PL1.setPL1("PL1-B500-H250-T150", 500, 250, 150, 755, 180, 25, 855, 300, 60, 470, 0.826, 2.1, 8.55, "C 16.5")
             End If
             If Syur2 = 8 Then
-                Call P1.setPL1("PL1-B500-H250-T200", 500, 250, 200, 755, 180, 25, 855, 300, 110, 520, 1.204, 3.1, 8.55, "C 16.5")
+                Call PL1.setPL1("PL1-B500-H250-T200", 500, 250, 200, 755, 180, 25, 855, 300, 110, 520, 1.204, 3.1, 8.55, "C 16.5")
             End If
             If Syur2 = 9 Then
-                Call P1.setPL1("PL1-B500-H250-T250", 500, 250, 250, 755, 180, 25, 855, 300, 160, 570, 1.581, 4.1, 8.55, "C 16.5")
+                Call PL1.setPL1("PL1-B500-H250-T250", 500, 250, 250, 755, 180, 25, 855, 300, 160, 570, 1.581, 4.1, 8.55, "C 16.5")
             End If
-            b1 = P1.B / Scal
-            h1 = P1.H / Scal
-            t1 = P1.T / Scal
-            b11 = P1.b1 / Scal
-            b22 = P1.b2 / Scal
-            b33 = P1.b3 / Scal
-            b44 = P1.b4 / Scal
-            h11 = P1.h1 / Scal
-            h22 = P1.h2 / Scal
-            h33 = P1.h3 / Scal
+            b1 = PL1.B / Scal
+            h1 = PL1.H / Scal
+            t1 = PL1.T / Scal
+            b11 = PL1.b1 / Scal
+            b22 = PL1.b2 / Scal
+            b33 = PL1.b3 / Scal
+            b44 = PL1.b4 / Scal
+            h11 = PL1.h1 / Scal
+            h22 = PL1.h2 / Scal
+            h33 = PL1.h3 / Scal
             ' Like the pipe types, these quantities and the block name are copied without dividing
             ' by Scal.
-            Conc1 = P1.Conc
-            Waku1 = P1.Waku
-            Kiso1 = P1.Kiso
-            block1 = P1.Block
-            CMD = P1.Name & "が選択されました。"
-            Names = P1.Name
+            Conc1 = PL1.Conc
+            Waku1 = PL1.Waku
+            Kiso1 = PL1.Kiso
+            block1 = PL1.Block
+            CMD = PL1.Name & "が選択されました。"
+            Names = PL1.Name
             ' The PL1 sizes come in groups of three for each height. H150 uses Syur3 4 (片面R A種),
             ' H200 uses 5 (B種) and H250 uses 6 (C種). For example, Syur2 5 gives 片面R B種. Syur3 is
             ' overwritten here and keeps this value after the click.
@@ -1310,13 +1310,13 @@ Partial Public Class Form1
             Call org(0, 0)
             mojisize = 3
             Heights = mojisize
-            d = "組み合わせL型側溝PL1 (" & P1.Name & ")"
+            d = "組み合わせL型側溝PL1 (" & PL1.Name & ")"
             x1 = 105 - Heights * Len(d) / 2
             Titles2(x1, 262.5, 111, 262.5, Heights, kaku, d, style, OrgX, OrgY)
             '凡例
             mojisize = 3
             Heights = mojisize
-            d = "組み合わせL型側溝PL1 (" & P1.Name & ")"
+            d = "組み合わせL型側溝PL1 (" & PL1.Name & ")"
             y1 = 95.5
 
             x1 = 95 - 3 * Len(d) / 2 / 2
@@ -1327,48 +1327,48 @@ Partial Public Class Form1
         If Syur = 15 Then
             Call waku()
             If Syur2 = 1 Then
-                Call P2.setPL2("PL2-B500-H150-T150", 500, 150, 150, 830, 150, 15, 930, 200, 60, 370, 0.96, 2.7, 9.3, "A 16.5")
+                Call PL2.setPL2("PL2-B500-H150-T150", 500, 150, 150, 830, 150, 15, 930, 200, 60, 370, 0.96, 2.7, 9.3, "A 16.5")
             End If
             If Syur2 = 2 Then
-                Call P2.setPL2("PL2-B500-H150-T200", 500, 150, 200, 830, 150, 15, 930, 200, 110, 420, 1.375, 3.7, 9.3, "A 16.5")
+                Call PL2.setPL2("PL2-B500-H150-T200", 500, 150, 200, 830, 150, 15, 930, 200, 110, 420, 1.375, 3.7, 9.3, "A 16.5")
             End If
             If Syur2 = 3 Then
-                Call P2.setPL2("PL2-B500-H150-T250", 500, 150, 250, 830, 150, 15, 930, 200, 160, 470, 1.79, 4.7, 9.3, "A 16.5")
+                Call PL2.setPL2("PL2-B500-H150-T250", 500, 150, 250, 830, 150, 15, 930, 200, 160, 470, 1.79, 4.7, 9.3, "A 16.5")
             End If
             If Syur2 = 4 Then
-                Call P2.setPL2("PL2-B500-H200-T150", 500, 200, 150, 870, 180, 20, 970, 250, 60, 420, 0.984, 2.7, 9.7, "B 16.5")
+                Call PL2.setPL2("PL2-B500-H200-T150", 500, 200, 150, 870, 180, 20, 970, 250, 60, 420, 0.984, 2.7, 9.7, "B 16.5")
             End If
             If Syur2 = 5 Then
-                Call P2.setPL2("PL2-B500-H200-T200", 500, 200, 200, 870, 180, 20, 970, 250, 110, 470, 1.419, 3.7, 9.7, "B 16.5")
+                Call PL2.setPL2("PL2-B500-H200-T200", 500, 200, 200, 870, 180, 20, 970, 250, 110, 470, 1.419, 3.7, 9.7, "B 16.5")
             End If
             If Syur2 = 6 Then
-                Call P2.setPL2("PL2-B500-H200-T250", 500, 200, 250, 870, 180, 20, 970, 250, 160, 520, 1.854, 4.7, 9.7, "B 16.5")
+                Call PL2.setPL2("PL2-B500-H200-T250", 500, 200, 250, 870, 180, 20, 970, 250, 160, 520, 1.854, 4.7, 9.7, "B 16.5")
             End If
             If Syur2 = 7 Then
-                Call P2.setPL2("PL2-B500-H250-T150", 500, 250, 150, 880, 180, 25, 980, 300, 60, 470, 0.99, 2.7, 9.8, "C 16.5")
+                Call PL2.setPL2("PL2-B500-H250-T150", 500, 250, 150, 880, 180, 25, 980, 300, 60, 470, 0.99, 2.7, 9.8, "C 16.5")
             End If
             If Syur2 = 8 Then
-                Call P2.setPL2("PL2-B500-H250-T200", 500, 250, 200, 880, 180, 25, 980, 300, 110, 520, 1.43, 3.7, 9.8, "C 16.5")
+                Call PL2.setPL2("PL2-B500-H250-T200", 500, 250, 200, 880, 180, 25, 980, 300, 110, 520, 1.43, 3.7, 9.8, "C 16.5")
             End If
             If Syur2 = 9 Then
-                Call P2.setPL2("PL2-B500-H250-T250", 500, 250, 250, 880, 180, 25, 980, 300, 160, 570, 1.87, 4.7, 9.8, "C 16.5")
+                Call PL2.setPL2("PL2-B500-H250-T250", 500, 250, 250, 880, 180, 25, 980, 300, 160, 570, 1.87, 4.7, 9.8, "C 16.5")
             End If
-            b1 = P2.B / Scal
-            h1 = P2.H / Scal
-            t1 = P2.T / Scal
-            b11 = P2.b1 / Scal
-            b22 = P2.b2 / Scal
-            b33 = P2.b3 / Scal
-            b44 = P2.b4 / Scal
-            h11 = P2.h1 / Scal
-            h22 = P2.h2 / Scal
-            h33 = P2.h3 / Scal
-            Conc1 = P2.Conc
-            Waku1 = P2.Waku
-            Kiso1 = P2.Kiso
-            block1 = P2.Block
-            CMD = P2.Name & "が選択されました。"
-            Names = P2.Name
+            b1 = PL2.B / Scal
+            h1 = PL2.H / Scal
+            t1 = PL2.T / Scal
+            b11 = PL2.b1 / Scal
+            b22 = PL2.b2 / Scal
+            b33 = PL2.b3 / Scal
+            b44 = PL2.b4 / Scal
+            h11 = PL2.h1 / Scal
+            h22 = PL2.h2 / Scal
+            h33 = PL2.h3 / Scal
+            Conc1 = PL2.Conc
+            Waku1 = PL2.Waku
+            Kiso1 = PL2.Kiso
+            block1 = PL2.Block
+            CMD = PL2.Name & "が選択されました。"
+            Names = PL2.Name
             ' PL2 uses the 両面R stones: H150 uses 1, H200 uses 2 and H250 uses 3. Syur3 keeps this
             ' value after the click.
             If Syur2 = 1 Or Syur2 = 2 Or Syur2 = 3 Then
@@ -1414,13 +1414,13 @@ Partial Public Class Form1
             Call org(0, 0)
             mojisize = 3
             Heights = mojisize
-            d = "組み合わせL型側溝PL2 (" & P2.Name & ")"
+            d = "組み合わせL型側溝PL2 (" & PL2.Name & ")"
             x1 = 105 - Heights * Len(d) / 2
             Titles2(x1, 262.5, 111, 262.5, Heights, kaku, d, style, OrgX, OrgY)
             '凡例
             mojisize = 3
             Heights = mojisize
-            d = "組み合わせL型側溝PL2 (" & P2.Name & ")"
+            d = "組み合わせL型側溝PL2 (" & PL2.Name & ")"
 
             y1 = 95.5
 
