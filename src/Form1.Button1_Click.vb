@@ -167,7 +167,7 @@ Partial Public Class Form1
 
             ' This centres the legend on x = 95, taking each character as 1.5 wide, half of the
             ' height 3. A 20-character legend starts at 95 - 15 = 80.
-            x1 = 95 - 3 * Len(d) / 2 / 2
+            x1 = 95 - Heights * Len(d) / 2 / 2
             ' kaku is set to 0 only here, after the main title has already been written with
             ' whatever value kaku held before.
             kaku = 0
@@ -235,7 +235,7 @@ Partial Public Class Form1
             d = "歩道用落蓋式側溝PU2" & " " & Pu2.Name & "(B" & Trim(Math.Round(b * Scal, 0)) & "-H" & Trim(Math.Round(H * Scal, 0)) & ")"
             y1 = 95.5
 
-            x1 = 95 - 3 * Len(d) / 2 / 2
+            x1 = 95 - Heights * Len(d) / 2 / 2
             kaku = 0
             style = "KANJI"
             Titles2(x1, y1, x1 + 10, y1, Heights, kaku, d, style, OrgX, OrgY)
@@ -292,7 +292,7 @@ Partial Public Class Form1
             d = "車道用落蓋式側溝PU3" & " " & Pu3.Name & "(B" & Trim(Math.Round(b * Scal, 0)) & "-H" & Trim(Math.Round(H * Scal, 0)) & " 縦断T-25" & ")"
             y1 = 95.5
 
-            x1 = 95 - 3 * Len(d) / 2 / 2
+            x1 = 95 - Heights * Len(d) / 2 / 2
             kaku = 0
             style = "KANJI"
             Titles2(x1, y1, x1 + 10, y1, Heights, kaku, d, style, OrgX, OrgY)
@@ -369,7 +369,7 @@ Partial Public Class Form1
             d = "管渠型側溝DOA" & " " & DoA.Name & "(B" & Trim(Math.Round(a2 * Scal, 0)) & "-H" & Trim(Math.Round(c2 * Scal, 0)) & ")"
             y1 = 95.5
 
-            x1 = 95 - 3 * Len(d) / 2 / 2
+            x1 = 95 - Heights * Len(d) / 2 / 2
             kaku = 0
             style = "KANJI"
             Titles2(x1, y1, x1 + 10, y1, Heights, kaku, d, style, OrgX, OrgY)
@@ -472,7 +472,7 @@ Partial Public Class Form1
             d = "管渠型側溝DOB" & " " & DoB.Name & "(B" & Trim(Math.Round(a3 * Scal, 0)) & "-H" & Trim(Math.Round(c3 * Scal, 0)) & ")"
             y1 = 95.5
 
-            x1 = 95 - 3 * Len(d) / 2 / 2
+            x1 = 95 - Heights * Len(d) / 2 / 2
             kaku = 0
             style = "KANJI"
             Titles2(x1, y1, x1 + 10, y1, Heights, kaku, d, style, OrgX, OrgY)
@@ -552,7 +552,7 @@ Partial Public Class Form1
             d = "Ｕ型側溝(農業用)" & Un.Name & "(B" & Trim(Math.Round(b * Scal, 0)) & "-H" & Trim(Math.Round(H * Scal, 0)) & ")"
             y1 = 95.5
 
-            x1 = 95 - 3 * Len(d) / 2 / 2
+            x1 = 95 - Heights * Len(d) / 2 / 2
             kaku = 0
             style = "KANJI"
             Titles2(x1, y1, x1 + 10, y1, Heights, kaku, d, style, OrgX, OrgY)
@@ -656,7 +656,7 @@ Partial Public Class Form1
             d = "暗渠-パイプカルバート(P1-RC-D" & Trim(Str(d1 * Scal)) & ")"
             y1 = 95.5
 
-            x1 = 95 - 3 * Len(d) / 2 / 2
+            x1 = 95 - Heights * Len(d) / 2 / 2
             kaku = 0
             style = "KANJI"
             Titles2(x1, y1, x1 + 10, y1, Heights, kaku, d, style, OrgX, OrgY)
@@ -727,7 +727,7 @@ Partial Public Class Form1
             d = "暗渠-パイプカルバート(P1-PC-D" & Trim(Str(d1 * Scal)) & ")"
             y1 = 95.5
 
-            x1 = 95 - 3 * Len(d) / 2 / 2
+            x1 = 95 - Heights * Len(d) / 2 / 2
             kaku = 0
             style = "KANJI"
             Titles2(x1, y1, x1 + 10, y1, Heights, kaku, d, style, OrgX, OrgY)
@@ -800,7 +800,7 @@ Partial Public Class Form1
             d = "暗渠-パイプカルバート(P3-D" & Trim(Str(d1 * Scal)) & ")"
             y1 = 95.5
 
-            x1 = 95 - 3 * Len(d) / 2 / 2
+            x1 = 95 - Heights * Len(d) / 2 / 2
             kaku = 0
             style = "KANJI"
             ' No legend Titles2 call follows in this type. d, x1 and y1 still hold the legend text
@@ -859,7 +859,7 @@ Partial Public Class Form1
             d = "暗渠-パイプカルバート(P4-D" & Trim(Str(d1 * Scal)) & ")"
             y1 = 95.5
 
-            x1 = 95 - 3 * Len(d) / 2 / 2
+            x1 = 95 - Heights * Len(d) / 2 / 2
             kaku = 0
             style = "KANJI"
             ' As with type 11, d, x1 and y1 hold the legend text and position when P41 runs, and
@@ -955,7 +955,7 @@ Partial Public Class Form1
             d = "暗渠-パイプカルバート(P2-RC-D" & Trim(Str(d1 * Scal)) & ")"
             y1 = 95.5
 
-            x1 = 95 - 3 * Len(d) / 2 / 2
+            x1 = 95 - Heights * Len(d) / 2 / 2
             kaku = 0
             style = "KANJI"
             Titles2(x1, y1, x1 + 10, y1, Heights, kaku, d, style, OrgX, OrgY)
@@ -1025,7 +1025,7 @@ Partial Public Class Form1
             d = "暗渠パイプカルバート(P2-PC-D" & Trim(Str(d1 * Scal)) & ")"
             y1 = 95.5
 
-            x1 = 95 - 3 * Len(d) / 2 / 2
+            x1 = 95 - Heights * Len(d) / 2 / 2
             kaku = 0
             style = "KANJI"
             Titles2(x1, y1, x1 + 10, y1, Heights, kaku, d, style, OrgX, OrgY)
@@ -1209,7 +1209,7 @@ Partial Public Class Form1
             d = "ボックスカルバート " & CBX.Name & "(B" & Trim(Math.Round(b1 * Scal, 0)) & "-H" & Trim(Math.Round(h1 * Scal, 0)) & ")"
             y1 = 95.5
 
-            x1 = 95 - 3 * Len(d) / 2 / 2
+            x1 = 95 - Heights * Len(d) / 2 / 2
             kaku = 0
             style = "KANJI"
             Titles2(x1, y1, x1 + 10, y1, Heights, kaku, d, style, OrgX, OrgY)
@@ -1319,7 +1319,7 @@ Partial Public Class Form1
             d = "組み合わせL型側溝PL1 (" & PL1.Name & ")"
             y1 = 95.5
 
-            x1 = 95 - 3 * Len(d) / 2 / 2
+            x1 = 95 - Heights * Len(d) / 2 / 2
             kaku = 0
             style = "KANJI"
             Titles2(x1, y1, x1 + 10, y1, Heights, kaku, d, style, OrgX, OrgY)
@@ -1424,7 +1424,7 @@ Partial Public Class Form1
 
             y1 = 95.5
 
-            x1 = 95 - 3 * Len(d) / 2 / 2
+            x1 = 95 - Heights * Len(d) / 2 / 2
             kaku = 0
             style = "KANJI"
             Titles2(x1, y1, x1 + 10, y1, Heights, kaku, d, style, OrgX, OrgY)
