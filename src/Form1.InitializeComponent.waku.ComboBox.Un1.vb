@@ -382,7 +382,6 @@ Partial Public Class Form1
     ''' </summary>
     Public Sub waku()
         Dim Name As String
-        Dim iHeights As Integer
         Dim hx1, hy1 As Double
 
         ' Origin at 0,0, so every coordinate in this method is an absolute sheet position, unlike
@@ -436,12 +435,11 @@ Partial Public Class Form1
 
         Heights = 4
         Name = "単　位　数　量　計　算　書"
-        iHeights = CInt(Heights)
         hy1 = 272
         ' Centred on the inner border, so this must run while px(1) and px(2) still hold 25 and
         ' 191. The title is 13 characters including its full-width spaces, so hx1 = 108 - 4 * 13 /
         ' 2 = 82.
-        hx1 = (px(1) + px(2)) / 2 - iHeights * Len(Name) / 2
+        hx1 = (px(1) + px(2)) / 2 - Heights * Len(Name) / 2
 
         kaku = 0
         style = "KANJI"
@@ -478,7 +476,6 @@ Partial Public Class Form1
         Call layer0("D-TTL-TXT")
 
         Heights = 3
-        iHeights = CInt(Heights)
 
         'タイトル
 
@@ -486,7 +483,7 @@ Partial Public Class Form1
         hy1 = 88
         ' Each heading is centred on its column: 40 is midway between 25 and 55, 70 between 55 and
         ' 85, 125 between 85 and 165, 169 between 165 and 173, and 182 between 173 and 191.
-        hx1 = 38 + 2 - iHeights * Len(Name) / 2
+        hx1 = 38 + 2 - Heights * Len(Name) / 2
         kaku = 0
         style = "KANJI"
 
@@ -496,21 +493,21 @@ Partial Public Class Form1
 
         Name = "規格寸法"
         hy1 = 88
-        hx1 = 66 + 4 - iHeights * Len(Name) / 2
+        hx1 = 66 + 4 - Heights * Len(Name) / 2
         kaku = 0
         style = "KANJI"
         Call Titles2(hx1, hy1, hx1 + 10, hy1, Heights, kaku, Name, style, OrgX, OrgY)
 
         Name = "計 算 式"
         hy1 = 88
-        hx1 = 121 + 4 - iHeights * Len(Name) / 2
+        hx1 = 121 + 4 - Heights * Len(Name) / 2
         kaku = 0
         style = "KANJI"
         Call Titles2(hx1, hy1, hx1 + 10, hy1, Heights, kaku, Name, style, OrgX, OrgY)
 
         Name = "単位"
         hy1 = 88
-        hx1 = 165 + 4 - iHeights * Len(Name) / 2
+        hx1 = 165 + 4 - Heights * Len(Name) / 2
         kaku = 0
         style = "KANJI"
         Call Titles2(hx1, hy1, hx1 + 10, hy1, Heights, kaku, Name, style, OrgX, OrgY)
@@ -519,7 +516,7 @@ Partial Public Class Form1
 
         Name = "数　量"
         hy1 = 88
-        hx1 = 182 - iHeights * Len(Name) / 2
+        hx1 = 182 - Heights * Len(Name) / 2
         kaku = 0
         style = "KANJI"
         Call Titles2(hx1, hy1, hx1 + 10, hy1, Heights, kaku, Name, style, OrgX, OrgY)
