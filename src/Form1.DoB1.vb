@@ -1,14 +1,12 @@
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
     Sub DoB1()
-        Dim p0 As Double, ang0 As Double, ang1 As Double, tmp1 As Double
+        Dim ang0 As Double, ang1 As Double
         Dim We(,) As Double
         ReDim We(10, 10)
-        Dim x(30) As Double, y(30) As Double, Height0 As Double, dleng1 As Double
-        Dim wsong As Double, hsong As Double, txt0 As String, hx0 As Double, hy0 As Double
+        Dim x(30) As Double, y(30) As Double, dleng1 As Double
+        Dim txt0 As String, hx0 As Double, hy0 As Double
         Dim xo1 As Double, yo1 As Double, xo6 As Double, yo6 As Double
-        Dim xz As Double, yz As Double, x22 As Double, y22 As Double
-        Dim x23 As Double, y23 As Double, r0 As Double
 
         org(105, 150)
         ' Text height in drawing units. Sizes here are real lengths divided by Scal, and dimension

@@ -78,7 +78,6 @@ Partial Public Class Form1
     ''' below matches that count.
     ''' </summary>
     Public Sub MakeStyle() 'New 040615
-        Dim styname As String
         PrintLine(fileno, 0)
         PrintLine(fileno, "TABLE")
         PrintLine(fileno, 2)

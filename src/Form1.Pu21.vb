@@ -5,18 +5,14 @@ Partial Public Class Form1
 
     Public Sub Pu21()
         '切土（路体 ポケットなし  縦断分止め無し）
-        Dim pt_y, pt_x, c, mort, f, d, a, aa As Double
-        Dim s, t, u As Integer
+        Dim pt_y, pt_x, c, f, d, a, aa As Double
         ' Point lists of x and y. Each shape fills them from index 1 and passes the count to
         ' kakou11.
         Dim Kyori(30) As Double
         Dim kas4(30) As Double
         Dim en_c(10, 10) As Double
-        Dim Hmort_dim, Y0 As Double
-        Dim xx, yy As Double
         Dim txt As String
         Dim m, n As Double
-        Dim copy_layer As String
 
         org(105, 150)  'ｸﾘｱ画面再描画
         ' Text height in drawing units.
