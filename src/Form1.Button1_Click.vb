@@ -1465,8 +1465,6 @@ Partial Public Class Form1
 
 
         Call org(0, 0)
-        org(0, 0)
-        org(0, 0)
 
 
         ' In DXF, ENDSEC needs a group code 0 line before it, and none is written here. The file
